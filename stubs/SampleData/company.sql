@@ -70,7 +70,8 @@ CREATE TABLE [party] (
   accounttype INTEGER,
   dropening DOUBLE,
   cropening DOUBLE,
-  billwisedetail INTEGER
+  billwisedetail INTEGER,
+  yearfrom DATETIME
 );
 CREATE TABLE [product] (
   pno1 INTEGER,
@@ -762,6 +763,12 @@ CREATE TABLE [fyear] (
   sno INTEGER
 );
 CREATE TABLE [fyeardetail] (
+  sno INTEGER
+);
+CREATE TABLE [lrdispatch] (
+  sno INTEGER
+);
+CREATE TABLE [lrdispatchdetail] (
   sno INTEGER
 );
 CREATE INDEX [product__product1] ON [product] (pno1);

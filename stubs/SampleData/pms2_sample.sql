@@ -13,12 +13,12 @@ INSERT INTO parameter2 (FieldName1, FieldValue1, FiledValue2, FIELDVALUE3, Filed
  ('NEXTCLOSING', NULL, NULL, '\PMS1', '1'),
  ('CLOSINGINFO', NULL, NULL, 'COMPANYNO-1||OLD-\PMS2||NEW-\PMS1||DATE-05/04/2025||TIME-10:15:00 AM', NULL);
 INSERT INTO groupaccount (groupaccno, accountbook) VALUES (1, 'B'), (2, 'B'), (8, 'P'), (12, 'B'), (30, 'B');
-INSERT INTO party (pcode, pname, address1, address2, city, [state], bstno, accounttype, dropening, cropening, billwisedetail) VALUES
- (1, 'City Medical Store', 'Station Road', '', 'Pune', 'Maharashtra', '27AAAPC1111A1Z1', 1, 0, 0, 0),
- (2, 'Care Chemists', 'MG Road', '', 'Pune', 'Maharashtra', '27AAAPC2222A1Z2', 1, 0, 0, 0),
- (3, 'Alpha Pharma Distributors', 'Industrial Area', '', 'Mumbai', 'Maharashtra', '27AAAPA3333A1Z3', 2, 0, 0, 0),
- (4, 'Beta Healthcare', 'Camp', '', 'Pune', 'Maharashtra', '27AAAPB4444A1Z4', 2, 0, 0, 0),
- (5, 'Discount Allowed', '', '', '', '', '', 8, 0, 0, 0);
+INSERT INTO party (pcode, pname, address1, address2, city, [state], bstno, accounttype, dropening, cropening, billwisedetail, yearfrom) VALUES
+ (1, 'City Medical Store', 'Station Road', '', 'Pune', 'Maharashtra', '27AAAPC1111A1Z1', 1, 0, 0, 0, '2024-04-01 00:00:00'),
+ (2, 'Care Chemists', 'MG Road', '', 'Pune', 'Maharashtra', '27AAAPC2222A1Z2', 1, 0, 0, 0, '2024-04-01 00:00:00'),
+ (3, 'Alpha Pharma Distributors', 'Industrial Area', '', 'Mumbai', 'Maharashtra', '27AAAPA3333A1Z3', 2, 0, 0, 0, '2024-04-01 00:00:00'),
+ (4, 'Beta Healthcare', 'Camp', '', 'Pune', 'Maharashtra', '27AAAPB4444A1Z4', 2, 0, 0, 0, '2024-04-01 00:00:00'),
+ (5, 'Discount Allowed', '', '', '', '', '', 8, 0, 0, 0, '2024-04-01 00:00:00');
 INSERT INTO product (pno1, pname, pack1, pack2, mrp, purchaserate, salerate) VALUES
  (1, 'Paracetamol 500mg Tab', 10, 1, 25, 15, 20),
  (2, 'Amoxicillin 250mg Cap', 10, 1, 60, 40, 50),
