@@ -53,6 +53,7 @@ Public Module JK_Modprogress
     Private Sub dmSetProgress(ByVal pTitle As String, ByVal pCaption As String, ByVal pMax As Integer, ByVal pValue As Integer, ByVal pMessage As String, ByVal pMarquee As Integer)
         With frmProgress
             .Text = pTitle
+            .lblTitle.Text = pTitle
             .lblCaption.Text = pCaption
             .lblMessage.Text = pMessage
             If pMax > 0 Then
