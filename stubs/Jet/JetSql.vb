@@ -275,7 +275,7 @@ Public Module JetSql
     ' UPDATE (a INNER JOIN b ON c1) INNER JOIN c ON c2 SET a.x = e, ... WHERE w
     '   -> UPDATE a SET x = e, ... FROM b, c WHERE (c1) AND (c2) AND (w)
     ' Jet applies a join update once per joined row, so SET a.x = a.x + e with several matching
-    ' rows adds e of each; that form becomes x = a.x + (SELECT total(0 + e) FROM ... ).
+    ' rows adds e of each; that form becomes x = a.x + jet_d.v with jet_d the sums of (0 + e) by target row.
     Private Function UpdateJoin(ByVal toks As List(Of Token), ByVal first As Integer) As String
         Dim setAt As Integer = -1, whereAt As Integer = -1, hasJoin As Boolean = False
         Dim depth As Integer = 0
@@ -346,7 +346,7 @@ Public Module JetSql
         refs.RemoveAt(0)
         Dim names As New List(Of String)
         Dim tparts() As String = Regex.Split(target, "\s+")
-        names.Add(tparts(tparts.Length - 1).Trim("["c, "]"c))
+        If tparts.Length > 1 Then names.Add(tparts(tparts.Length - 1).Trim("["c, "]"c))
         names.Add(tparts(0).Substring(tparts(0).LastIndexOf("."c) + 1).Trim("["c, "]"c))
 
         Dim whereText As String = ""
@@ -356,7 +356,7 @@ Public Module JetSql
         Dim fromWhere As String = " FROM " & String.Join(", ", refs) & " WHERE " & String.Join(" AND ", allConds)
 
         ' SET items
-        Dim items As New List(Of String), accItems As New List(Of String)
+        Dim items As New List(Of String), accItems As New List(Of String), accSums As New List(Of String)
         Dim setEnd As Integer = If(whereAt >= 0, whereAt, toks.Count)
         Dim start As Integer = setAt + 1
         depth = 0
@@ -383,7 +383,9 @@ Public Module JetSql
                    names.Contains(toks(r0).Text.Trim("["c, "]"c), StringComparer.OrdinalIgnoreCase) AndAlso
                    String.Equals(toks(r2).Text.Trim("["c, "]"c), col.Trim("["c, "]"c), StringComparison.OrdinalIgnoreCase) AndAlso
                    (IsPunct(toks, r3, "+") OrElse IsPunct(toks, r3, "-")) Then
-                    accItems.Add(col & " = " & Concat(toks, r0, r3).Trim() & " + (SELECT total(0 " & Concat(toks, r3, k).Trim().TrimEnd(";"c) & ")" & fromWhere & ")")
+                    Dim v As String = "jet_v" & (accItems.Count + 1).ToString()
+                    accItems.Add(col & " = " & Concat(toks, r0, r3).Trim() & " + jet_d." & v)
+                    accSums.Add("total(0 " & Concat(toks, r3, k).Trim().TrimEnd(";"c) & ") AS " & v)
                 End If
                 start = k + 1
             End If
@@ -391,7 +393,9 @@ Public Module JetSql
 
         Dim head As String = Concat(toks, 0, first + 1) & " " & target & " SET "
         If accItems.Count = items.Count Then
-            Return head & String.Join(", ", accItems) & " WHERE EXISTS (SELECT 1" & fromWhere & ")"
+            Dim q As String = names(0)
+            Return head & String.Join(", ", accItems) & " FROM (SELECT " & q & ".rowid AS jet_rid, " & String.Join(", ", accSums) &
+                   " FROM " & target & ", " & fromWhere.Substring(6) & " GROUP BY " & q & ".rowid) AS jet_d WHERE " & q & ".rowid = jet_d.jet_rid"
         End If
         Return head & String.Join(", ", items) & fromWhere
     End Function
