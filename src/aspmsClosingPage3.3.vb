@@ -192,7 +192,7 @@ DD1:
             Dim pmsdate As Date
             pmsdate = Mytable1000.Fields("yearto").Value
 
-            getMdb = Split(file, "\")
+            Dim getMdb() As String = Split(file, "\")
             getoldMdb = "\" & getMdb(getMdb.Length() - 1)
             ' A file already at bbk1 is kept as it is and not overwritten.
             If (Not System.IO.File.Exists(bbk1)) Then

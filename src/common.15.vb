@@ -372,7 +372,6 @@ Partial Module common
             End While
 
 
-            tOpen.Edit()
             ' The format keeps at least one integer digit and one decimal digit, with up to seven
             ' decimals. For example, 12 becomes "12.0", 3.25 stays "3.25" and 0.333333333 becomes
             ' "0.3333333".
@@ -433,8 +432,8 @@ Partial Module common
         If SrecordtableTempRemoteStock.Rows.Count > 0 Then
             ' Backslashes are removed from Newmdb to build the file name. For example, "\data2"
             ' gives "data2_OPENINGSTATEMENT_CLOSING.xml" inside WArea.
-            If File.Exists(WArea & "\" & Newmdb.Replace("\", "") & "_OPENINGSTATEMENT_CLOSING.xml") Then
-                File.Delete(WArea & "\" & Newmdb.Replace("\", "") & "_OPENINGSTATEMENT_CLOSING.xml")
+            If IO.File.Exists(WArea & "\" & Newmdb.Replace("\", "") & "_OPENINGSTATEMENT_CLOSING.xml") Then
+                IO.File.Delete(WArea & "\" & Newmdb.Replace("\", "") & "_OPENINGSTATEMENT_CLOSING.xml")
             End If
             ' The schema is written with the data so column types come back when the file is read.
             SrecordtableTempRemoteStock.WriteXml(WArea & "\" & Newmdb.Replace("\", "") & "_OPENINGSTATEMENT_CLOSING.xml", XmlWriteMode.WriteSchema)

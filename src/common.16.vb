@@ -236,7 +236,7 @@ Partial Module common
         newfilepath1 = WArea & "\blank"
         ' The backup name has minute resolution, and CopyFile overwrites. A second run in the same
         ' minute therefore replaces the earlier .Old copy.
-        newfilepath3 = WArea & "\" & LTrim(Str(Year(Today))) & LTrim(Str(Month(Today))) & LTrim(Str(Day(Today))) & LTrim(Str(Hour(TimeOfDay()))) & LTrim(Str(Minute(TimeOfDay()))) & ".Old"
+        newfilepath3 = WArea & "\" & LTrim(Str(Year(Today))) & LTrim(Str(Month(Today))) & LTrim(Str(DateAndTime.Day(Today))) & LTrim(Str(Hour(TimeOfDay()))) & LTrim(Str(Minute(TimeOfDay()))) & ".Old"
         If fso.FileExists(oldfilename & "." & databaseType) Then
             FileExist = True
             fso.CopyFile(oldfilename & "." & databaseType, newfilepath3, True)
@@ -354,7 +354,7 @@ Partial Module common
 
         ' The old file is renamed before blank takes its name. Reversing these two steps would
         ' make the second rename fail on an existing file.
-        Rename(file & "." & databaseType, file & LTrim(Str(Year(Today))) & LTrim(Str(Month(Today))) & LTrim(Str(Day(Today))) & LTrim(Str(Hour(TimeOfDay()))) & LTrim(Str(Minute(TimeOfDay()))) & ".bak") ' Old
+        Rename(file & "." & databaseType, file & LTrim(Str(Year(Today))) & LTrim(Str(Month(Today))) & LTrim(Str(DateAndTime.Day(Today))) & LTrim(Str(Hour(TimeOfDay()))) & LTrim(Str(Minute(TimeOfDay()))) & ".bak") ' Old
         Rename(WArea & "\blank." & databaseType, file & "." & databaseType) ' New
 
         If asProjectType = "PMSW" Then

@@ -38,7 +38,7 @@ Module pms
         End If
         ' Each entry starts with a newline so appended exceptions stay separated. The file is
         ' created on the first write.
-        File.AppendAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
+        IO.File.AppendAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
     End Sub
 
     Sub JK_ApplicationLogWritterText(ByVal err As String)
@@ -46,7 +46,7 @@ Module pms
         If Not Directory.Exists(Application.StartupPath & "\OPERATION\ERROR") Then
             Directory.CreateDirectory(Application.StartupPath & "\OPERATION\ERROR")
         End If
-        File.AppendAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
+        IO.File.AppendAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
     End Sub
 
     Sub JK_ApplicationLogWritterTextForComman(ByVal err As String)
@@ -55,7 +55,7 @@ Module pms
             Directory.CreateDirectory(Application.StartupPath & "\OPERATION\ERROR")
         End If
         ' WriteAllText replaces the file, so grc.txt holds only the latest message.
-        File.WriteAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
+        IO.File.WriteAllText(_pathName, String.Format("{0}{1}", Environment.NewLine, err.ToString()))
     End Sub
 
     ' Check Internet Available

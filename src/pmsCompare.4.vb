@@ -47,9 +47,9 @@ Partial Public Class pmsCompare
             dt = pmsLoadDataTable("company", G_Con_PCom)
             ' "yy-" keeps the two-digit year of yearto and a dash. Each prefix below is put in
             ' front of it, so "S" gives "S24-" for a yearto whose year ends in 24.
-            Dim YearCode As String = Format(dt(0)("yearto"), "yy-")
-            Dim Yfrom As Date = dt(0)("yearfrom")
-            Dim YTo As Date = dt(0)("yearto")
+            Dim YearCode As String = Format(dt.Rows(0)("yearto"), "yy-")
+            Dim Yfrom As Date = dt.Rows(0)("yearfrom")
+            Dim YTo As Date = dt.Rows(0)("yearto")
             Thrd = ""
 
             ' Thrd is assigned only in this branch. On the account-wise path it is still

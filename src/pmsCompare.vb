@@ -43,12 +43,7 @@ Partial Public Class pmsCompare
     ''' Invtype are both String. Splitting this line needs an explicit type on each name.
     ''' </summary>
     Dim pno As Integer
-    Dim QtyP As Double
-    Dim AmtP As Double
-    Dim AmtB As Double
 
-    Dim balanceP As Double
-    Dim balanceB As Double
     ''' <summary>
     ''' By the same rule, dat and duedat are both Date, and pcode, j and k are all Integer.
     ''' </summary>
@@ -56,23 +51,6 @@ Partial Public Class pmsCompare
     Dim duedat As Date
     Dim j As Integer
     Dim k As Integer
-    ''' <summary>
-    ''' All eight names here are Double, from the single As at the end.
-    ''' </summary>
-    Dim totalP As Double
-    Dim totalB As Double
-    Dim rate As Double
-    Dim purrate As Double
-    Dim mrp As Double
-    Dim netrate As Double
-    ''' <summary>
-    ''' pno1, pno1P and pno1B are Integer; batchno, batchnoP and batchnoB are String.
-    ''' </summary>
-    Dim pno1P As Integer
-    Dim pno1B As Integer
-    Dim batchno As String
-    Dim batchnoP As String
-    Dim batchnoB As String
 
     ''' <summary>
     ''' Both dr and drd are DataRow.
