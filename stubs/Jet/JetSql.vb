@@ -276,6 +276,7 @@ Public Module JetSql
     '   -> UPDATE a SET x = e, ... FROM b, c WHERE (c1) AND (c2) AND (w)
     ' Jet applies a join update once per joined row, so SET a.x = a.x + e with several matching
     ' rows adds e of each; that form becomes x = a.x + jet_d.v with jet_d the sums of (0 + e) by target row.
+    ' The program's join updates are all INNER JOINs; a LEFT JOIN here is read as an inner one.
     Private Function UpdateJoin(ByVal toks As List(Of Token), ByVal first As Integer) As String
         Dim setAt As Integer = -1, whereAt As Integer = -1, hasJoin As Boolean = False
         Dim depth As Integer = 0
