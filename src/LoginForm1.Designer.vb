@@ -148,7 +148,7 @@ Partial Class LoginForm1
         'Panel5
         '
         Me.Panel5.BackColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.Panel5.BackgroundImage = My.Resources.Resources.dynod_lg
+        Me.Panel5.BackgroundImage = My.Resources.Resources.torbelia_lg
         Me.Panel5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.Panel5.Location = New System.Drawing.Point(6, 5)
         Me.Panel5.Name = "Panel5"
