@@ -14,7 +14,7 @@ Partial Public Class pmsCompare
     ''' Fills dgStock with three kinds of rows. MODIFY rows are batches present in both years whose
     ''' values differ. ADD rows are batches in the previous year's closing stock with no opening
     ''' row. DELETE rows are opening batches of the current year with no previous closing stock.
-    ''' prevDBFilePath is given without ".accdb", because the query below appends it.
+    ''' prevDBFilePath is given without its extension, because the query below appends databaseType.
     ''' </summary>
     Public Sub StockCompareInformation(ByVal PrevConnection As OleDbConnection, curCon As OleDbConnection, prevDBFilePath As String)
         ' Any statement that throws is skipped and the next one runs, so a failed step leaves its
@@ -305,7 +305,7 @@ Partial Public Class pmsCompare
                     " 0 as o_instrate,0 as o_netrate,  " & _
                     " 0 as o_traderate, stock.quantity as CurrentStock,'N' as tp, count(c.batchno) as tot  " & _
                     " from ((PRODSTOCKOPENING as p left join  " & _
-                    " [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & ".accdb].[STOCK] as c on p.pno1=c.pno1 And p.batchno=c.batchno) left join product on p.pno1=product.pno1) " & _
+                    " [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & "." & databaseType & "].[STOCK] as c on p.pno1=c.pno1 And p.batchno=c.batchno) left join product on p.pno1=product.pno1) " & _
                     " left join stock on p.pno1=stock.pno1 and p.batchno=stock.batchno" & _
                     " where p.quantity>0 group by " & _
                     " p.pno1, product.pname, p.batchno ,p.quantity, p.expdate,p.salerate, " & _
@@ -313,7 +313,7 @@ Partial Public Class pmsCompare
                     " p.traderate, stock.quantity"
 
         ' Runs on the current year's connection. The previous year's file is opened inline with
-        ' common.D_pwd and prevDBFilePath plus ".accdb".
+        ' common.D_pwd and prevDBFilePath plus "." and databaseType.
         DtaOP = New OleDbDataAdapter(query, curCon)
         dt1.Dispose()
         dt1 = New DataTable

@@ -97,7 +97,7 @@ Partial Public Class pmsCompare
         Next dr2
 
         Str = "SELECT mid(p.no1," & OpngPrefix.Trim.Length + 1 & ",len(p.no1)) AS p_invno, p.[date] AS p_invdate,party.pname, p." & AmountColumnName & " AS p_gross, p.paid AS p_paid, 0 AS p_noitem, p.gross AS p_total, 0 AS p_saletax, " & _
-                " p.pcode AS p_pcode, count(b.mno) AS tot From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & ".accdb].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.mno) left join party on p.pcode=party.pcode  WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
+                " p.pcode AS p_pcode, count(b.mno) AS tot From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & "." & databaseType & "].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.mno) left join party on p.pcode=party.pcode  WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
                 " GROUP BY p.no1, p.[date], p." & AmountColumnName & " , p.paid, p.gross, p.pcode, party.pname;"
         da = New OleDbDataAdapter(Str, CurrentConnection)
         dt = New DataTable
@@ -197,7 +197,7 @@ Partial Public Class pmsCompare
         Next dr2
 
         Str = "SELECT mid(p.no1," & OpngPrefix.Trim.Length + 1 & ",len(p.no1)) AS p_invno, p.[date] AS p_invdate,party.pname, p.dramount AS p_gross, p.paid AS p_paid, 0 AS p_noitem, p.gross AS p_total, 0 AS p_saletax, " & _
-                " p.pcode AS p_pcode, count(b.invno) AS tot From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & ".accdb].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.invno) left join party on p.pcode=party.pcode  WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
+                " p.pcode AS p_pcode, count(b.invno) AS tot From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & "." & databaseType & "].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.invno) left join party on p.pcode=party.pcode  WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
                 " GROUP BY p.no1, p.[date], p.dramount, p.paid, p.gross, p.pcode, party.pname;"
         da = New OleDbDataAdapter(Str, CurrentConnection)
         dt = New DataTable

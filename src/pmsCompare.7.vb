@@ -37,7 +37,7 @@ Partial Public Class pmsCompare
         dsAdapter.Fill(dsTable)
         dsAdapter.Dispose()
 
-        ' The file path used for the previous-year party table. ".accdb" is appended where it is
+        ' The file path used for the previous-year party table. "." and databaseType are appended where it is
         ' used.
         CurrentDataFile = WArea & Mytable1000.Fields("OldDataFile").Value.ToString.Trim
         ' Assumes the company table has at least one row; an empty table throws. Backslashes are
@@ -236,11 +236,10 @@ Partial Public Class pmsCompare
                         SubStrParams.Add(Val(Myadj))
                         myNarration = myNarration & vbCrLf & " ".PadLeft(7) & "ACCOUNT MODIFY> ENTRY: " & smy & ", ACCOUNT: " & dgRow.Cells(5).Value.ToString & " [" & Myadj & "], " & Myopening & " UPDATE WITH " & DiffClos.ToString
                     Else
-                        SubStr = "Select p.* into party from [; PWD=" & D_pwd & ";DATABASE=" & CurrentDataFile & ".accdb].[party] as p where p.pcoe=?"
+                        SubStr = "Insert into party (pcode, pname,address1,address2,city,[state],bstno, accounttype, dropening, cropening) Select pcode, pname,address1,address2,city,[state],bstno, accounttype, ?, ? from [; PWD=" & D_pwd & ";DATABASE=" & CurrentDataFile & "." & databaseType & "].[party] where pcode=?"
+                        SubStrParams.Add(IIf(Myopening = "dropening", DiffClos, 0))
+                        SubStrParams.Add(IIf(Myopening = "cropening", DiffClos, 0))
                         SubStrParams.Add(Val(Myadj))
-                        Str = "Update party set " & Myopening & "=" & DiffClos.ToString & " where pcode=?"
-                        StrParams.Clear()
-                        StrParams.Add(Val(Myadj))
                         myNarration = myNarration & vbCrLf & " ".PadLeft(7) & "ACCOUNT ACCEPT> ENTRY: " & smy & ", ACCOUNT: " & dgRow.Cells(5).Value.ToString & " [" & Myadj & "], THIS ACCOUNT WAS NOT EXISTS IN CURRENT DATABAS SO IT HAS BEEN IMPORTED FROM PREVIOUS YEAR AND UPDATE THE " & Myopening & " FIELD WITH " & DiffClos.ToString
                     End If
                     dsTable.Dispose()
@@ -393,7 +392,7 @@ Partial Public Class pmsCompare
                 If dr.Length = 0 Then
                     Str = "Insert into party (pcode, pname,address1,address2,city,[state],bstno, accounttype, dropening, cropening) " & _
                     " Select  pcode, pname,address1,address2,city,[state],bstno, accounttype, " & drVal.ToString & " As dropening," & crVal.ToString & " As cropening " & _
-                    " from [; PWD=" & D_pwd & ";DATABASE=" & CurrentDataFile & ".accdb].[Party] where pcode=?"
+                    " from [; PWD=" & D_pwd & ";DATABASE=" & CurrentDataFile & "." & databaseType & "].[Party] where pcode=?"
                 Else
                     Str = "Update party Set dropening=" & drVal.ToString & ", cropening=" & crVal.ToString & " where pcode=?"
                 End If

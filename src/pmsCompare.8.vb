@@ -57,7 +57,7 @@ Partial Public Class pmsCompare
         Dim isUpdated As Boolean = False
         For Each dr As DataGridViewRow In dgStock.Rows
             ' Rows that are not ticked are skipped, and so are rows marked "X". Column 1 holds the
-            ' action: "->" updates rates and quantity, "+" inserts a batch, " < -" zeroes
+            ' action: "->" updates rates and quantity, "+" inserts a batch, "<-" zeroes
             ' quantity.
             If dr.Cells(0).Value = False Then
                 Continue For
@@ -233,7 +233,7 @@ Partial Public Class pmsCompare
                     ",Sale Rate: " & dr.Cells("CL SaleRate").Value.ToString & ", Pur Rate: " & dr.Cells("CL PurRate").Value.ToString & _
                     ", MRP: " & dr.Cells("CL MRP").Value.ToString & ", Inst Rate: " & dr.Cells("CL InstRate").Value.ToString & _
                     ", Trade Rate: " & dr.Cells("CL TradeRate").Value.ToString & ", Net Rate: " & dr.Cells("CL NetRate").Value.ToString
-            ElseIf dr.Cells(1).Value = " < -" Then ' Missing In Previous DataBase 
+            ElseIf dr.Cells(1).Value = "<-" Then ' Missing In Previous DataBase 
                 recCtr = recCtr + 1
                 clQty = Val(dr.Cells("CL Qty").Value.ToString)
                 opQty = Val(dr.Cells("OP Qty").Value.ToString)

@@ -114,7 +114,7 @@ Partial Public Class pmsCompare
                   " p.[date] AS p_invdate,party.pname, p." & Fld & " AS p_gross," & _
                   " p.paid AS p_paid, 0 AS p_noitem, p.gross AS p_total, 0 AS p_saletax, " & _
                   " p.pcode AS p_pcode, count(b.creditno) AS tot" & _
-                  " From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & ".accdb].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.creditno)" & _
+                  " From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & "." & databaseType & "].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.creditno)" & _
                   " left join party on p.pcode=party.pcode" & _
                   " WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
                   " GROUP BY p.no1, p.[date], p." & Fld & ", p.paid, p.gross, p.pcode,party.pname;"
@@ -231,7 +231,7 @@ Partial Public Class pmsCompare
                   " p.[date] AS p_invdate,party.pname, p.cramount AS p_gross," & _
                   " p.paid AS p_paid, 0 AS p_noitem, p.gross AS p_total, 0 AS p_saletax, " & _
                   " p.pcode AS p_pcode, count(b.invno) AS tot" & _
-                  " From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & ".accdb].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.sno)" & _
+                  " From (openingbalance As p LEFT Join [; PWD=" & common.D_pwd & ";DATABASE=" & prevDBFilePath & "." & databaseType & "].[" & tblName & "] AS b ON p.[no1]='" & OpngPrefix & "'+b.sno)" & _
                   " left join party on p.pcode=party.pcode " & _
                   " WHERE left(p.no1," & OpngPrefix.Length & ")='" & OpngPrefix & "' " & _
                   " GROUP BY p.no1, p.[date], p.cramount, p.paid, p.gross, p.pcode, party.pname;"
