@@ -789,3 +789,21 @@ CREATE INDEX [replaceout__sale1] ON [replaceout] (invno);
 CREATE INDEX [release__sale1] ON [release] (invno);
 CREATE INDEX [pack__sale1] ON [pack] (invno);
 CREATE INDEX [challan__purchase1] ON [challan] (sno);
+-- Compare With P_Year (issue 7): the supplier's bill number of a purchase or transfer-in (counted by
+-- pmsCompareOpening.DataFetching_PUR_TIN_CHAL), and the saved queries MSALE, MTRANSFEROUT, MCREDIT,
+-- MDEBIT, MPURCHASE, MTRANSFERIN, MMONEYDETAIL and MVOUCHERDETAIL the account-wise compare
+-- (pmsCompare.11.vb) reads from the previous year's file: each gives its document table's rows, as
+-- the party balance of common.5.vb (DataForReturnBalance) reads the same tables. A batch Accept adds
+-- to prodstockopening (pmsCompare.8.vb) names no quantityfree: it gets Access's default 0.
+ALTER TABLE [purchase] ADD COLUMN invno TEXT COLLATE NOCASE;
+ALTER TABLE [transferin] ADD COLUMN invno TEXT COLLATE NOCASE;
+CREATE VIEW [MSALE] AS SELECT * FROM [sale];
+CREATE VIEW [MTRANSFEROUT] AS SELECT * FROM [transferout];
+CREATE VIEW [MCREDIT] AS SELECT * FROM [credit];
+CREATE VIEW [MDEBIT] AS SELECT * FROM [debit];
+CREATE VIEW [MPURCHASE] AS SELECT * FROM [purchase];
+CREATE VIEW [MTRANSFERIN] AS SELECT * FROM [transferin];
+CREATE VIEW [MMONEYDETAIL] AS SELECT * FROM [moneydetail];
+CREATE VIEW [MVOUCHERDETAIL] AS SELECT * FROM [voucherdetail];
+CREATE TRIGGER [prodstockopening__quantityfree0] AFTER INSERT ON [prodstockopening] WHEN NEW.quantityfree IS NULL
+BEGIN UPDATE [prodstockopening] SET quantityfree = 0 WHERE rowid = NEW.rowid; END;

@@ -66,3 +66,5 @@ INSERT INTO journaldetail (mno, mdate, pcode, cramount, dramount, paid, acctype)
 -- A payment voucher of 300 to Beta Healthcare, not set against a bill.
 INSERT INTO voucher (mno, mdate, salespersonno) VALUES ('1', '2025-12-01 00:00:00', 0);
 INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2025-12-01 00:00:00', 4, 0, 300, 0, 'Dr');
+-- Compare With P_Year (issue 7): the suppliers' bill numbers of the purchases.
+UPDATE purchase SET invno = 'AP/' || sno;
