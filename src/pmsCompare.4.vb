@@ -25,6 +25,7 @@ Partial Public Class pmsCompare
         OldCon.ConnectionString = mpReturnDynamicConstr(file, common.databaseType)
         OldCon.Open()
         If G_Con_PCom.State = ConnectionState.Closed Then G_Con_PCom.Open()
+        Thrd = WArea + Mytable1000.Fields("OldDataFile").Value.ToString.Trim
         If lblAccountStyle.Text = "Account Wise Closing" Then
             DataFetching_AccountWise()
 
@@ -50,11 +51,6 @@ Partial Public Class pmsCompare
             Dim YearCode As String = Format(dt.Rows(0)("yearto"), "yy-")
             Dim Yfrom As Date = dt.Rows(0)("yearfrom")
             Dim YTo As Date = dt.Rows(0)("yearto")
-            Thrd = ""
-
-            ' Thrd is assigned only in this branch. On the account-wise path it is still
-            ' unassigned when passed to StockCompareInformation.
-            Thrd = WArea + Mytable1000.Fields("OldDataFile").Value.ToString.Trim
 
             '---------------------------------------------------------------
             Dim SfNm As String = "START: " + Format(Now, "hh:mm:ss fff tt")
