@@ -121,7 +121,7 @@ Partial Module common
                 lbxStatus.Update()
                 ' The destination keeps the name after the last backslash. An existing copy is
                 ' overwritten.
-                System.IO.File.Copy(My.Application.Info.DirectoryPath.ToString & "\" & diar1_2(dv).ToString, backupx & "\" & diar1_2(dv).ToString.Substring(diar1_2(dv).ToString.LastIndexOf("\") + 1).ToString, True)
+                System.IO.File.Copy(My.Application.Info.DirectoryPath.ToString & "\" & diar1_2(dv).Name, backupx & "\" & diar1_2(dv).Name, True)
                 i += 1
                 Application.DoEvents()
                 lbxStatus.Text = "Backup Processing..."

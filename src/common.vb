@@ -171,7 +171,7 @@ Partial Module common
     '=================================================
 
     Public G_Con As ADODB.Connection
-    Public pmsG_con As ADODB.Connection
+    Public pmsG_con As New ADODB.Connection
     Public pmsConstr As String
     Public PerG_Con As ADODB.Connection
     Public PreConstr As String
