@@ -47,6 +47,7 @@ Namespace Global.ADODB
 
     Public Class Connection
         Private db As JetDb
+        Private ReadOnly recordsets As New List(Of WeakReference)
 
         Public Property ConnectionString As String
 
@@ -69,10 +70,21 @@ Namespace Global.ADODB
             db = JetDb.Open(Me.ConnectionString)
         End Sub
 
+        ''' <summary>Closes the connection and, as ADO does, the Recordsets open on it.</summary>
         Public Sub Close()
             If db Is Nothing Then Throw JetDb.JetError("Operation is not allowed when the object is closed.")
+            For Each w As WeakReference In recordsets
+                Dim rs As Recordset = TryCast(w.Target, Recordset)
+                If rs IsNot Nothing Then rs.Detach(Me)
+            Next
+            recordsets.Clear()
             db.Close()
             db = Nothing
+        End Sub
+
+        Friend Sub Register(ByVal rs As Recordset)
+            recordsets.RemoveAll(Function(w) Not w.IsAlive)
+            recordsets.Add(New WeakReference(rs))
         End Sub
 
         ''' <summary>Runs a statement; a query gives an open Recordset, anything else a closed one.</summary>
@@ -161,12 +173,11 @@ Namespace Global.ADODB
         Private conn As Connection
         Private isOpen As Boolean
         Private res As JetResult
-        Private pendingSql As String
-        Private pendingValues As List(Of Object)
         Private table As String
         Private rows As List(Of Row)
         Private pos As Integer
         Private lastSeekFound As Boolean = True
+        Private ids As Dictionary(Of Long, Integer)
 
         Public Property Index As String
 
@@ -258,10 +269,8 @@ Namespace Global.ADODB
             If m.Success Then
                 ' A table by name: read at first use, as a dynamic cursor would show it then.
                 table = m.Groups(1).Value.Trim("["c, "]"c)
-                pendingSql = Nothing
+                db.Load("SELECT * FROM " & JetDb.Quote(table) & " LIMIT 0", Nothing, False)
             Else
-                pendingSql = sql
-                pendingValues = values
                 Dim one As Match = Regex.Match(sql, "^\s*select\s+(?<top>top\s+\d+\s+)?(?<cols>.+?)\s+from\s+(?<tbl>\[[^\]]+\]|[A-Za-z_]\w*)(?:\s+(?:as\s+)?(?<alias>(?!where\b|order\b)[A-Za-z_]\w*))?\s*(?<rest>(?:where|order)\b.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                 If one.Success AndAlso Not Regex.IsMatch(one.Groups("cols").Value, "^\s*distinct", RegexOptions.IgnoreCase) _
                     AndAlso Not Regex.IsMatch(sql, "\b(join|union|group\s+by|having|into)\b", RegexOptions.IgnoreCase) Then
@@ -277,6 +286,17 @@ Namespace Global.ADODB
             End If
             isOpen = True
             pos = 0
+            conn.Register(Me)
+        End Sub
+
+        ''' <summary>Closed with its connection.</summary>
+        Friend Sub Detach(ByVal c As Connection)
+            If isOpen AndAlso conn Is c Then
+                isOpen = False
+                res = Nothing
+                rows = Nothing
+                table = Nothing
+            End If
         End Sub
 
         ''' <summary>Opens on rows already read (schema listings).</summary>
@@ -312,6 +332,7 @@ Namespace Global.ADODB
             End If
             r.Rows = Nothing
             res = r
+            ids = Nothing
         End Sub
 
         Private Sub Load()
@@ -450,6 +471,7 @@ Namespace Global.ADODB
                 End If
                 row.RowId = db.Load("SELECT last_insert_rowid()", Nothing, False).Rows(0)(0)
                 row.IsNew = False
+                If ids IsNot Nothing Then ids(CLng(row.RowId)) = pos
                 Reread(row)
             Else
                 values.Add(row.RowId)
@@ -511,13 +533,20 @@ Namespace Global.ADODB
             pos = rows.Count
             If Not lastSeekFound Then Return
             Dim id As Object = found.Rows(0)(0)
-            Dim at As Integer = rows.FindIndex(Function(r) Not r.Deleted AndAlso Object.Equals(CLng(r.RowId), CLng(id)))
-            If at < 0 Then
+            If ids Is Nothing Then
+                ids = New Dictionary(Of Long, Integer)
+                For i As Integer = 0 To rows.Count - 1
+                    If rows(i).RowId IsNot Nothing Then ids(CLng(rows(i).RowId)) = i
+                Next
+            End If
+            Dim at As Integer
+            If Not ids.TryGetValue(CLng(id), at) OrElse rows(at).Deleted Then
                 Dim row As New Row
                 row.RowId = id
                 ReDim row.Values(res.Names.Count - 1)
                 rows.Add(row)
                 at = rows.Count - 1
+                ids(CLng(id)) = at
             End If
             Reread(rows(at))
             pos = at

@@ -183,6 +183,9 @@ Namespace Global.JetStandIn
                     Return cmd.ExecuteNonQuery()
                 End Using
             Catch ex As SqliteException
+                ' Jet's text for an index name a table already has (mldLinkTables matches it).
+                Dim m As Match = Regex.Match(ex.Message, "index ""?(\w+?)__(\w+)""? already exists", RegexOptions.IgnoreCase)
+                If m.Success Then Throw JetError(ex.Message & vbCrLf & "Table '" & m.Groups(1).Value & "' already has an index named '" & m.Groups(2).Value & "'.")
                 Throw JetError(ex.Message)
             End Try
         End Function
@@ -212,7 +215,13 @@ Namespace Global.JetStandIn
                         While rd.Read()
                             Dim row(rd.FieldCount - 1) As Object
                             For i As Integer = 0 To rd.FieldCount - 1
-                                row(i) = FromDb(rd.GetValue(i), res.DeclTypes(i))
+                                Dim v As Object
+                                Try
+                                    v = rd.GetValue(i)
+                                Catch ex As FormatException
+                                    v = rd.GetString(i)
+                                End Try
+                                row(i) = FromDb(v, res.DeclTypes(i))
                             Next
                             res.Rows.Add(row)
                         End While
@@ -229,7 +238,8 @@ Namespace Global.JetStandIn
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             Select Case decl
                 Case "DATETIME", "DATE"
-                    If TypeOf v Is String Then Return Date.Parse(CStr(v), CultureInfo.InvariantCulture)
+                    Dim d As Date
+                    If TypeOf v Is String AndAlso (Date.TryParse(CStr(v), CultureInfo.InvariantCulture, DateTimeStyles.None, d) OrElse Date.TryParse(CStr(v), d)) Then Return d
                 Case "BIT"
                     If Not TypeOf v Is Boolean Then Return CDbl(v) <> 0
                 Case "INTEGER", ""
