@@ -63,13 +63,23 @@ Namespace Global.JetStandIn
             Return ""
         End Function
 
-        ''' <summary>The existing file a Jet path names (\ as /, each part matched without regard to case).</summary>
+        ''' <summary>The existing file a Jet path names (\ as /, each part matched without regard to
+        ''' case). A relative path is taken from the current folder, else from the program's folder
+        ''' (on the users' machines the program starts in its own folder).</summary>
         Public Shared Function FindFile(ByVal jetPath As String) As String
             Dim p As String = If(jetPath, "").Trim.Replace("\", "/")
             If p = "" OrElse p.EndsWith("/") OrElse p.IndexOfAny("<>""|*?".ToCharArray) >= 0 OrElse p.Any(Function(c) AscW(c) < 32) Then
                 Throw JetError("Not a valid file name.")
             End If
-            Dim cur As String = If(p.StartsWith("/"), "/", Directory.GetCurrentDirectory())
+            If p.StartsWith("/") Then Return FindFrom("/", p, jetPath)
+            Try
+                Return FindFrom(Directory.GetCurrentDirectory(), p, jetPath)
+            Catch ex As Exception
+                Return FindFrom(AppDomain.CurrentDomain.BaseDirectory, p, jetPath)
+            End Try
+        End Function
+
+        Private Shared Function FindFrom(ByVal cur As String, ByVal p As String, ByVal jetPath As String) As String
             For Each part As String In p.Split("/"c)
                 If part = "" OrElse part = "." Then Continue For
                 Dim nxt As String = Path.Combine(cur, part)
