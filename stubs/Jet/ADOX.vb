@@ -78,9 +78,11 @@ Namespace Global.ADOX
         Public Sub Delete(ByVal Item As Object)
             Dim name As String = CStr(Item)
             Dim db As JetDb = cat.Engine
-            If db.Links().Any(Function(l) String.Equals(CStr(l(0)), name, StringComparison.OrdinalIgnoreCase)) Then
+            Dim link As Object() = db.Links().FirstOrDefault(Function(l) String.Equals(CStr(l(0)), name, StringComparison.OrdinalIgnoreCase))
+            If link IsNot Nothing Then
                 db.Execute("DELETE FROM main.MSysLinks WHERE Name = ? COLLATE NOCASE", New List(Of Object) From {name}, False)
                 If db.HasTable("temp", name) Then db.Execute("DROP VIEW temp." & JetDb.Quote(name), Nothing, False)
+                db.DetachUnused(CStr(link(1)))
             ElseIf db.HasTable("main", name) Then
                 db.Execute("DROP TABLE main." & JetDb.Quote(name), Nothing, False)
             Else

@@ -107,7 +107,11 @@ Namespace Global.JetStandIn
             If full = FilePath Then Return "main"
             Dim schemaName As String = Nothing
             If attached.TryGetValue(full, schemaName) Then Return schemaName
-            schemaName = "jet" & (attached.Count + 1).ToString
+            Dim n As Integer = 1
+            While attached.ContainsValue("jet" & n.ToString)
+                n += 1
+            End While
+            schemaName = "jet" & n.ToString
             Using cmd As New SqliteCommand("ATTACH DATABASE @f AS " & schemaName, Cn)
                 cmd.Parameters.AddWithValue("@f", full)
                 cmd.ExecuteNonQuery()
@@ -115,6 +119,27 @@ Namespace Global.JetStandIn
             attached.Add(full, schemaName)
             Return schemaName
         End Function
+
+        ''' <summary>Detaches a linked file no link names any more, so that a name it holds no
+        ''' longer resolves there.</summary>
+        Public Sub DetachUnused(ByVal jetPath As String)
+            Dim full As String
+            Try
+                full = FindFile(jetPath)
+            Catch ex As Exception
+                Return
+            End Try
+            Dim schemaName As String = Nothing
+            If Not attached.TryGetValue(full, schemaName) Then Return
+            For Each link As Object() In Links()
+                Try
+                    If FindFile(CStr(link(1))) = full Then Return
+                Catch ex As Exception
+                End Try
+            Next
+            RunPlain("DETACH DATABASE " & schemaName)
+            attached.Remove(full)
+        End Sub
 
         ''' <summary>Attaches the file of every link in MSysLinks, so that the link's name resolves there.</summary>
         Private Sub AttachLinks()
