@@ -204,7 +204,7 @@ Namespace Global.JetStandIn
             If values IsNot Nothing Then
                 For Each v As Object In values
                     Dim p As New SqliteParameter()
-                    p.Value = ToDb(v, True)
+                    p.Value = ToDb(v, translate)
                     cmd.Parameters.Add(p)
                 Next
             End If
@@ -284,13 +284,16 @@ Namespace Global.JetStandIn
             Return v
         End Function
 
-        ''' <summary>A value as it is stored: Date as 'yyyy-MM-dd HH:mm:ss', Boolean as -1/0.</summary>
+        ''' <summary>A value as it is stored: Date as 'yyyy-MM-dd HH:mm:ss', Boolean as -1/0; a
+        ''' parameter of the program's SQL given as dd/MM/yyyy text is stored as a date.</summary>
         Public Shared Function ToDb(ByVal v As Object, Optional ByVal fromParameter As Boolean = False) As Object
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If TypeOf v Is Date Then Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             If TypeOf v Is Boolean Then Return If(CBool(v), -1L, 0L)
             If TypeOf v Is Decimal Then Return CDbl(v)
             If TypeOf v Is Char Then Return CStr(v)
+            ' A whole Double (from Val) binds as an integer, so that it also meets a number kept as text.
+            If fromParameter AndAlso TypeOf v Is Double AndAlso Math.Floor(CDbl(v)) = CDbl(v) AndAlso Math.Abs(CDbl(v)) < 1.0E+15 Then Return CLng(v)
             If fromParameter AndAlso TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^\d{1,2}/\d{1,2}/\d{4}$") Then
                 Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             End If
