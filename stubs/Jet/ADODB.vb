@@ -272,12 +272,24 @@ Namespace Global.ADODB
                 db.Load("SELECT * FROM " & JetDb.Quote(table) & " LIMIT 0", Nothing, False)
             Else
                 Dim one As Match = Regex.Match(sql, "^\s*select\s+(?<top>top\s+\d+\s+)?(?<cols>.+?)\s+from\s+(?<tbl>\[[^\]]+\]|[A-Za-z_]\w*)(?:\s+(?:as\s+)?(?<alias>(?!where\b|order\b)[A-Za-z_]\w*))?\s*(?<rest>(?:where|order)\b.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                ' The rows of one table write back by rowid: a one-table SELECT, or "SELECT t.* FROM t
+                ' INNER JOIN ..." (Jet updates t through the join).
+                Dim q As String = Nothing
+                Dim at As Integer
                 If one.Success AndAlso Not Regex.IsMatch(one.Groups("cols").Value, "^\s*distinct", RegexOptions.IgnoreCase) _
                     AndAlso Not Regex.IsMatch(sql, "\b(join|union|group\s+by|having|into)\b", RegexOptions.IgnoreCase) Then
-                    Dim q As String = If(one.Groups("alias").Success, one.Groups("alias").Value, one.Groups("tbl").Value)
-                    Dim withId As String = sql.Substring(0, one.Groups("cols").Index) & q & ".rowid AS jet__rowid, " & sql.Substring(one.Groups("cols").Index)
+                    q = If(one.Groups("alias").Success, one.Groups("alias").Value, one.Groups("tbl").Value)
+                    at = one.Groups("cols").Index
+                Else
+                    Dim star As Match = Regex.Match(sql, "^\s*select\s+(?:top\s+\d+\s+)?(?<q>\[[^\]]+\]|[A-Za-z_]\w*)\.\*\s+from\s", RegexOptions.IgnoreCase)
+                    If star.Success AndAlso Not Regex.IsMatch(sql, "\b(union|group\s+by|having|into)\b", RegexOptions.IgnoreCase) Then
+                        q = star.Groups("q").Value
+                        at = star.Groups("q").Index
+                    End If
+                End If
+                If q IsNot Nothing Then
                     Try
-                        SetResult(db.Load(withId, values), one.Groups("tbl").Value.Trim("["c, "]"c))
+                        SetResult(db.Load(sql.Substring(0, at) & q & ".rowid AS jet__rowid, " & sql.Substring(at), values), "")
                     Catch ex As Exception
                         res = Nothing
                     End Try
@@ -322,11 +334,16 @@ Namespace Global.ADODB
                 rows.Add(row)
             Next
             If idCol >= 0 Then
+                ' The table written is the one whose rowid was read; only its columns are written.
+                table = If(baseTable <> "", baseTable, r.BaseTables(idCol))
+                If table = "" Then table = Nothing
                 r.Names.RemoveAt(idCol)
                 r.DeclTypes.RemoveAt(idCol)
                 r.BaseTables.RemoveAt(idCol)
                 r.BaseColumns.RemoveAt(idCol)
-                table = baseTable
+                For i As Integer = 0 To r.BaseColumns.Count - 1
+                    If Not String.Equals(r.BaseTables(i), table, StringComparison.OrdinalIgnoreCase) Then r.BaseColumns(i) = ""
+                Next
             Else
                 table = Nothing
             End If
