@@ -66,3 +66,9 @@ INSERT INTO journaldetail (mno, mdate, pcode, cramount, dramount, paid, acctype)
 -- A payment voucher of 300 to Beta Healthcare, not set against a bill.
 INSERT INTO voucher (mno, mdate, salespersonno) VALUES ('1', '2025-12-01 00:00:00', 0);
 INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2025-12-01 00:00:00', 4, 0, 300, 0, 'Dr');
+-- Closing run (issue 5): a bank account (group 12) with an opening of 5000, then a group 20 account,
+-- which opens at 0 (read after the bank, it must not take the bank's balance).
+INSERT INTO groupaccount (groupaccno, accountbook) VALUES (20, 'B');
+INSERT INTO party (pcode, pname, accounttype, dropening, cropening, billwisedetail, yearfrom) VALUES
+ (6, 'State Bank', 12, 5000, 0, 0, '2025-04-01 00:00:00'),
+ (7, 'Branch Account', 20, 0, 0, 0, '2025-04-01 00:00:00');

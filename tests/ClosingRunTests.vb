@@ -1,0 +1,176 @@
+Imports System.Text.RegularExpressions
+Imports pmsClosing
+
+''' <summary>
+''' The year's closing run (page 3's Next) on the sample company PMS1 (2025-26), reached as the user
+''' reaches it: the main window's Closing, then pages 1 and 2 with their Next. It makes pms3.
+''' </summary>
+Public Class ClosingRunTests
+    Implements IDisposable
+
+    Public Sub New()
+        Dispose()
+        FreshData()
+    End Sub
+
+    ''' <summary>Ends the program and removes what a run left: new year's files, the .accdb company,
+    ''' resume logs, stock statements, backups.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Restart()
+        For Each f As String In Directory.GetFiles(DataFolder).Where(Function(x) Regex.IsMatch(Path.GetFileName(x), "^(pms\w*[3-9]\.|pms1?\.accdb|pmsm1\.accdb|.*_CLOSING)", RegexOptions.IgnoreCase))
+            IO.File.Delete(f)
+        Next
+        For Each dir As String In Directory.GetDirectories(DataFolder, "P*")
+            Directory.Delete(dir, True)
+        Next
+    End Sub
+
+    ''' <summary>As a new start of the program: no forms, fresh wizard pages, nothing kept from a run.</summary>
+    Private Sub Restart()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Try : G_Con.Close() : Catch : End Try
+        Try : pmsG_con.Close() : Catch : End Try
+        common.Main()
+        pmsConstr = ""
+        dtStockverify = New DataTable
+        mldLinkTables.fileTaxDB = Nothing
+    End Sub
+
+    ''' <summary>From the main window's Closing button through pages 1 and 2 to page 3, whose options are
+    ''' ticked as given before its Next runs the closing.</summary>
+    Private Function RunClosing(ByVal currentStock As Boolean, ByVal billWise As Boolean) As aspmsClosingPage3
+        OpenCompany("PMS1")
+        MDIParent1JK = New MDIParent1
+        MDIParent1JK.Show()
+        MDIParent1JK.MenuToolStripMenuItem.PerformClick()
+        MDIParent1JK.btnClosing.PerformClick()
+        pmsClosingPage1.btnNext.PerformClick()
+        pmsClosingPage2.btnNext.PerformClick()
+        Dim page3 As aspmsClosingPage3 = pmsClosingPage3
+        page3.chkacwiseclosing.Checked = Not billWise
+        page3.chkbwoparty.Checked = billWise
+        page3.chkbwocompany.Checked = billWise
+        page3.chkCurrentstock.Checked = currentStock
+        page3.btnNext.PerformClick()
+        Return page3
+    End Function
+
+    Private Sub Exec(ByVal dataFile As String, ByVal sql As String)
+        Dim con As New ADODB.Connection
+        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
+        con.Execute(sql)
+        con.Close()
+    End Sub
+
+    ''' <summary>The rows of a query as "a|b|c" texts.</summary>
+    Private Function Rows(ByVal dataFile As String, ByVal sql As String) As String()
+        Return Query(dataFile, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, Format(v, "dd/MM/yyyy"), Convert.ToString(v))))).ToArray()
+    End Function
+
+    Private Sub AssertTransactionTablesEmpty(ByVal dataFile As String)
+        For Each t As String In {"sale", "saledetail", "purchase", "purchasedetail", "money", "moneydetail", "journal", "journaldetail", "voucher", "voucherdetail"}
+            Assert.Equal({t & "|0"}, Rows(dataFile, "select '" & t & "', count(*) from [" & t & "]"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BillWiseRunMakesNextYearsFile()
+        Using d As New Dialogs()
+            Dim page3 As aspmsClosingPage3 = RunClosing(True, True)
+            Assert.Equal("Financial Year Closing Successed...", page3.lblProg.Text)
+            Assert.True(pmsClosingPage4.Visible)
+        End Using
+        Assert.Equal({"Sample Pharma (24-25)|\PMS2|False", "Sample Pharma (25-26)|\PMS1|False", "Sample Pharma (26-27)|\PMS3|True"},
+                     Rows("pms.mdb", "select name, datafile, DefaultCompany from master order by companyno"))
+        Assert.Equal({"True"}, Rows("PMS1.mdb", "select closing from company"))
+        Assert.Equal({"\pms3|3"}, Rows("PMS1.mdb", "select FIELDVALUE3, FiledUsedName from parameter2 where FieldName1 = 'NEXTCLOSING'"))
+        Assert.Equal({"Sample Pharma (26-27)|01/04/2026|31/03/2027|01/04/2025|31/03/2026|False|\PMS1"},
+                     Rows("pms3.mdb", "select companyinfo, yearfrom, yearto, pyearfrom, pyearto, closing, OldDataFile from company"))
+        Assert.Equal(Rows("PMS1.mdb", "select pno1, batchno, expdate, quantity from stock order by pno1, batchno"),
+                     Rows("pms3.mdb", "select pno1, batchno, expdate, quantity from prodstockopening order by pno1, batchno"))
+        ' The old year ends in 2026: its bills are "..26-n"; the fully paid sale 1 and purchase 1 are
+        ' not there; the openings carried from 2024-25 (S25-3, B25-2) go on, unpaid.
+        Assert.Equal({"B25-2|3|0|2000", "B26-2|4||1200", "JD26-1|1|100|", "M26-1|2||500", "S25-3|1|1500|0", "S26-2|2|2000|", "S26-3|1|800|", "VH26-1|4|300|"},
+                     Rows("pms3.mdb", "select no1, pcode, dramount, cramount from openingbalance order by no1"))
+        Assert.Equal({"1|2400|0", "2|2000|500", "3|0|2000", "4|300|1200", "5|0|0", "6|5000|0", "7|0|0"},
+                     Rows("pms3.mdb", "select pcode, dropening, cropening from party order by pcode"))
+        AssertTransactionTablesEmpty("pms3.mdb")
+        Assert.Equal({"1|PMS|1|PMS|1|PMS|0|PMS|"}, Rows("pms3.mdb", "select FiledValue2 from parameter2 where FieldName1 = 'CLOSINGSETTINGLOG'"))
+        Assert.Equal("1:PMS:2:PMS:3-\pms3", IO.File.ReadAllText(Path.Combine(DataFolder, "PMS1_CLOSINGLOG.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub AccountWiseRunOnAnAccdbCompanyLinksTheNewSideFiles()
+        ' The same company kept in .accdb files; on Windows pmsM1 and pmsm1 are one file.
+        For Each f As String In {"pms", "PMS1"}
+            IO.File.Copy(Path.Combine(DataFolder, f & ".mdb"), Path.Combine(DataFolder, f & ".accdb"))
+        Next
+        IO.File.Move(Path.Combine(DataFolder, "pmsM1.accdb"), Path.Combine(DataFolder, "pmsm1.accdb"))
+        databaseType = "accdb"
+        Using d As New Dialogs()
+            Assert.Equal("Financial Year Closing Successed...", RunClosing(True, False).lblProg.Text)
+        End Using
+        Assert.Equal({"Sample Pharma (26-27)|\PMS3|True"}, Rows("pms.accdb", "select name, datafile, DefaultCompany from master where companyno = 3"))
+        Assert.Empty(Rows("pms3.accdb", "select * from openingbalance"))
+        Assert.Equal({"1|4400|0", "2|2500|0", "3|0|7000", "4|0|1900", "5|0|0", "6|5000|0", "7|0|0"},
+                     Rows("pms3.accdb", "select pcode, dropening, cropening from party order by pcode"))
+        AssertTransactionTablesEmpty("pms3.accdb")
+        ' Links of pms3 write into the new side files, and pmsm3's links read pms3.
+        Exec("pms3.accdb", "insert into temp (dstring) values ('through the link')")
+        Assert.Equal({"through the link"}, Rows("pmstmp3.accdb", "select dstring from temp"))
+        Assert.Empty(Rows("pmstmp1.accdb", "select dstring from temp where dstring = 'through the link'"))
+        Assert.Equal({"7"}, Rows("pmsm3.accdb", "select count(*) from party"))
+        Assert.Equal(Rows("pms3.accdb", "select count(*) from TaxAcDetails"), Rows("PmsTax3.accdb", "select count(*) from TaxAcDetails"))
+    End Sub
+
+    <Fact>
+    Public Sub StockLedgerRecomputesTheStockThatOpensTheYear()
+        ' A wrong quantity, and a batch bought and sold that lost its stock row.
+        Exec("PMS1.mdb", "update stock set quantity = -5 where batchno = 'PC101'")
+        Exec("PMS1.mdb", "delete from stock where batchno = 'PC102'")
+        Using d As New Dialogs()
+            Assert.Equal("Financial Year Closing Successed...", RunClosing(False, True).lblProg.Text)
+        End Using
+        Dim recomputed As String() = {"1|PC101|45", "1|PC102|190", "2|AM201|60", "3|CS301|50"}
+        Assert.Equal(recomputed, Rows("pms3.mdb", "select pno1, batchno, quantity from stock order by pno1, batchno"))
+        Assert.Equal(recomputed, Rows("pms3.mdb", "select pno1, batchno, quantity from prodstockopening order by pno1, batchno"))
+        Dim statement As New DataTable
+        statement.ReadXml(Path.Combine(DataFolder, "pms3_OPENINGSTATEMENT_CLOSING.xml"))
+        Assert.Equal(recomputed, statement.Rows.Cast(Of DataRow).Select(Function(r) r("Pno") & "|" & r("Batchno") & "|" & r("Qty")).OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ResumedRunReopensTheNewFileAndMakesNoOther()
+        Using d As New Dialogs()
+            RunClosing(True, True)
+            Exec("pms3.mdb", "delete from openingbalance where no1 = 'S26-3'")
+            ' The program is started again on the old company; its resume log names pms3.
+            Restart()
+            Dim page3 As aspmsClosingPage3 = RunClosing(True, True)
+            Assert.Equal("Financial Year Closing Successed...", page3.lblProg.Text)
+            Assert.True(pmsClosingPage4.Visible)
+        End Using
+        Assert.Equal(DataFolder & "\pms3", common.file)
+        Assert.False(IO.File.Exists(Path.Combine(DataFolder, "pms4.mdb")))
+        Assert.Equal(3, Query("pms.mdb", "select * from master").Rows.Count)
+        Assert.Equal(7, Query("pms3.mdb", "select * from openingbalance").Rows.Count)
+        Assert.Equal("1:PMS:2:PMS:3-\pms3", IO.File.ReadAllText(Path.Combine(DataFolder, "PMS1_CLOSINGLOG.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ClosedYearIsNotClosedAgainWithoutReclose()
+        Using d As New Dialogs()
+            RunClosing(True, True)
+            IO.File.Delete(Path.Combine(DataFolder, "PMS1_CLOSINGLOG.txt"))
+            Restart()
+            Dim page3 As aspmsClosingPage3 = RunClosing(True, True)
+            Assert.Equal("Financial Year Closing Start...", page3.lblProg.Text)
+            Assert.True(page3.Visible)
+        End Using
+        Assert.False(IO.File.Exists(Path.Combine(DataFolder, "pms4.mdb")))
+        Assert.Equal(3, Query("pms.mdb", "select * from master").Rows.Count)
+    End Sub
+
+End Class
