@@ -178,6 +178,7 @@ Public Class clsClosingMain
                  " And iif(a.seriesname Is null,'',a.seriesname)='' and iif(b.seriesname is null,'',b.seriesname)<>''"
         effAsql = 0
         effAsql = asRunQuery(query, cn)
+        lngRows = lngRows + effAsql
         ' Unlike the salesperson and series updates, gross is copied without testing the source
         ' value.
         query = "update openingbalance As a inner join " & dbName & _
@@ -190,9 +191,10 @@ Public Class clsClosingMain
         'TransferOut-S 
         prevYearSpan = "ST" & prevYear & "-"
         JK_ReSetProgressbar("CLOSING", "TRANSFEROUT", , , "Updating SalesPerson From Previous Year", -1)
-        ' "ST" plus the year and dash is five characters, so the prefix test takes five.
+        ' "ST" plus the year and dash is five characters, so the prefix test takes five and the
+        ' invoice number starts at position 6.
         query = "update openingbalance as a inner join " & dbName & _
-            ".[TRANSFEROUT] as b on  mid(a.no1,5,len(a.no1))=b.invno set a.salespersonno=b.salespersonno " & _
+            ".[TRANSFEROUT] as b on  mid(a.no1,6,len(a.no1))=b.invno set a.salespersonno=b.salespersonno " & _
                  " where left(a.no1,5)='" & prevYearSpan & _
             "' and [a.type]='Distribution'  " & _
             " And iif(a.salespersonno Is null,0,a.salespersonno)=0" & _
@@ -202,7 +204,7 @@ Public Class clsClosingMain
         lngRows = lngRows + effAsql
         JK_ReSetProgressbar("CLOSING", "TRANSFEROUT", , , "Updating BillSeries From Previous Year", -1)
         query = "update openingbalance as a inner join " & dbName & _
-            ".[TRANSFEROUT] as b on  mid(a.no1,5,len(a.no1))=b.invno set a.seriesname=b.seriesname " & _
+            ".[TRANSFEROUT] as b on  mid(a.no1,6,len(a.no1))=b.invno set a.seriesname=b.seriesname " & _
             " where left(a.no1,5)='" & prevYearSpan & _
             "' and [a.type]='Distribution' " & _
             " And iif(a.seriesname Is null,'',a.seriesname)='' and iif(b.seriesname is null,'',b.seriesname)<>''"
@@ -212,7 +214,7 @@ Public Class clsClosingMain
 
         JK_ReSetProgressbar("CLOSING", "TRANSFEROUT", , , "Updating Gross From Previous Year", -1)
         query = "update openingbalance as a inner join " & dbName & _
-            ".[TRANSFEROUT] as b on  mid(a.no1,5,len(a.no1))=b.invno set a.gross=b.gross" & _
+            ".[TRANSFEROUT] as b on  mid(a.no1,6,len(a.no1))=b.invno set a.gross=b.gross" & _
             " where left(a.no1,5)='" & prevYearSpan & _
             "' and [a.type]='Distribution'" & _
             " and iif(a.gross is null,0,a.gross)=0"
