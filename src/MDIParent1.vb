@@ -7,7 +7,8 @@ Public Class MDIParent1
         On Error Resume Next
         G_Con.Close()
         pmsCon.Close()
-        Application.Exit()
+        ' Application.Exit raises FormClosing again; .NET ignores the nested call, Mono recurses.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
