@@ -7,7 +7,9 @@ Public Class MDIParent1
         On Error Resume Next
         G_Con.Close()
         pmsCon.Close()
-        Application.Exit()
+        If openingSource = 0 Then
+            Application.Exit()
+        End If
     End Sub
 
     Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
