@@ -28,7 +28,8 @@ Public Class clsClosingMain
     End Sub
     ''' <summary>
     ''' Same setup as pmsOpenClosingProject, but it also runs Dbopen and
-    ''' pmsPreviousChk.pmsPreviousCompany before showing the compare window.
+    ''' pmsPreviousChk.pmsPreviousCompany, and shows the compare window only when that finds the
+    ''' previous year's file.
     ''' </summary>
     Public Sub pmsOpenCompare(ByVal pmsFile As String, ByVal pmsFile2 As String, ByVal UserName As String, ByVal callerFormMdi As Form)
         openingSource = 1
@@ -44,9 +45,10 @@ Public Class clsClosingMain
         LoginOperator = UserName
         Dbopen1()
         Dbopen()
-        pmsPreviousChk.pmsPreviousCompany()
-        Dim objCompare As New pmsCompare
-        objCompare.Show()
+        If pmsPreviousChk.pmsPreviousCompany() Then
+            Dim objCompare As New pmsCompare
+            objCompare.Show()
+        End If
 
     End Sub
     ''' <summary>
