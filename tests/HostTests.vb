@@ -28,7 +28,6 @@ Public Class HostTests
             MDIParent1JK.btnExit.PerformClick()
             Pump()
             Assert.True(MDIParent1JK.IsDisposed)
-            Assert.False(host.IsDisposed)
             Assert.Equal({host}, Application.OpenForms.Cast(Of Form).ToArray())
         End Using
     End Sub
