@@ -126,6 +126,15 @@ Public Class aspmsClosingPage1
                 ExecuteOnCurrentFile(oCon, "update prodstockopening set quantity = quantity + quantityfree, quantityfree = ? where quantityfree <> ?", 0, 0)
                 dmFileContent = dmFileContent & vbNewLine & "1. Add Opening Free Quantity In Opening Quantity."
             End If
+            If chk3.Checked Then
+                ExecuteOnCurrentFile(oCon, "update stock set quantity = ? where quantity < ?", 0, 0)
+                dmFileContent = dmFileContent & vbNewLine & "3. Set Quantity = 0, In Case Stock Found Negative."
+            End If
+            If chk4.Checked Then
+                ExecuteOnCurrentFile(oCon, "update stock set quantity = ?", 0)
+                dmFileContent = dmFileContent & vbNewLine & "4. Set All Quantity = 0 Of Stock."
+            End If
+            ' Batches are deleted after 3 and 4, so a quantity they set to 0 goes too.
             If chk2.Checked Then
                 If chk2A.Checked Then
                     ' A batch of quantity 0 stays when it is its product's last one: every other
@@ -136,14 +145,6 @@ Public Class aspmsClosingPage1
                     ExecuteOnCurrentFile(oCon, "delete from stock where quantity = ?", 0)
                     dmFileContent = dmFileContent & vbNewLine & "2. Delete All Those Batches Which Have Zero (0) Quantity."
                 End If
-            End If
-            If chk3.Checked Then
-                ExecuteOnCurrentFile(oCon, "update stock set quantity = ? where quantity < ?", 0, 0)
-                dmFileContent = dmFileContent & vbNewLine & "3. Set Quantity = 0, In Case Stock Found Negative."
-            End If
-            If chk4.Checked Then
-                ExecuteOnCurrentFile(oCon, "update stock set quantity = ?", 0)
-                dmFileContent = dmFileContent & vbNewLine & "4. Set All Quantity = 0 Of Stock."
             End If
             If chk5.Checked Then
                 ExecuteOnCurrentFile(oCon, "delete from stock")
