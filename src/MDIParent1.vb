@@ -8,7 +8,9 @@ Public Class MDIParent1
         G_Con.Close()
         pmsCon.Close()
         ' Application.Exit raises FormClosing again; .NET ignores the nested call, Mono recurses.
-        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
+        If openingSource = 0 And e.CloseReason <> CloseReason.ApplicationExitCall Then
+            Application.Exit()
+        End If
     End Sub
 
     Private Sub MDIParent1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
