@@ -327,51 +327,51 @@ DD1:
             ' The opening stock table is emptied and refilled from Mytable2 (the stock, as
             ' recomputed above when it was not taken as correct) one row at a time, with discount
             ' held to two decimals. Strip and tab quantities are copied only for PMSR.
-            sql1 = "delete * from prodstockopening"
-            G_Con.Execute(sql1)
-            Dbopen()
-            Dim cou As Integer
-            Ff = 0
-            cou = dtStockverify.Rows.Count
-            Dim I As Integer
-            I = 0
+                sql1 = "delete * from prodstockopening"
+                G_Con.Execute(sql1)
+                Dbopen()
+                Dim cou As Integer
+                Ff = 0
+                cou = dtStockverify.Rows.Count
+                Dim I As Integer
+                I = 0
 
-            Mytable2.MoveFirst()
-            Do While Mytable2.EOF = False
+                Mytable2.MoveFirst()
+                Do While Mytable2.EOF = False
 
-                lblProg.Text = "Preparing Stock is being processed..."
-                Application.DoEvents()
-                lblProg.Update()
-                Mytable319.AddNew()
-                Mytable319.Fields("pno1").Value = Mytable2.Fields("pno1").Value
-                Mytable319.Fields("batchno").Value = Mytable2.Fields("batchno").Value
-                Mytable319.Fields("expdate").Value = Mytable2.Fields("expdate").Value
-                Mytable319.Fields("quantity").Value = Mytable2.Fields("quantity").Value
-                Mytable319.Fields("purchaserate").Value = Mytable2.Fields("purchaserate").Value
-                Mytable319.Fields("salerate").Value = Mytable2.Fields("salerate").Value
-                Mytable319.Fields("instrate").Value = Mytable2.Fields("instrate").Value
-                Mytable319.Fields("netrate").Value = Mytable2.Fields("netrate").Value
-                Mytable319.Fields("excise").Value = Mytable2.Fields("excise").Value
-                Mytable319.Fields("cstsuffered").Value = Mytable2.Fields("cstsuffered").Value
-                Mytable319.Fields("discount").Value = Format(Mytable2.Fields("discount").Value, "########0.00")
-                Mytable319.Fields("scheme").Value = Mytable2.Fields("scheme").Value
-                Mytable319.Fields("mrp").Value = Mytable2.Fields("mrp").Value
-                Mytable319.Fields("traderate").Value = Mytable2.Fields("traderate").Value
-                Mytable319.Fields("saletax").Value = Mytable2.Fields("saletax").Value
-                Mytable319.Fields("purchasetax").Value = Mytable2.Fields("purchasetax").Value
-                Mytable319.Fields("touttax").Value = Mytable2.Fields("touttax").Value
-                Mytable319.Fields("tintax").Value = Mytable2.Fields("tintax").Value
+                    lblProg.Text = "Preparing Stock is being processed..."
+                    Application.DoEvents()
+                    lblProg.Update()
+                    Mytable319.AddNew()
+                    Mytable319.Fields("pno1").Value = Mytable2.Fields("pno1").Value
+                    Mytable319.Fields("batchno").Value = Mytable2.Fields("batchno").Value
+                    Mytable319.Fields("expdate").Value = Mytable2.Fields("expdate").Value
+                    Mytable319.Fields("quantity").Value = Mytable2.Fields("quantity").Value
+                    Mytable319.Fields("purchaserate").Value = Mytable2.Fields("purchaserate").Value
+                    Mytable319.Fields("salerate").Value = Mytable2.Fields("salerate").Value
+                    Mytable319.Fields("instrate").Value = Mytable2.Fields("instrate").Value
+                    Mytable319.Fields("netrate").Value = Mytable2.Fields("netrate").Value
+                    Mytable319.Fields("excise").Value = Mytable2.Fields("excise").Value
+                    Mytable319.Fields("cstsuffered").Value = Mytable2.Fields("cstsuffered").Value
+                    Mytable319.Fields("discount").Value = Format(Mytable2.Fields("discount").Value, "########0.00")
+                    Mytable319.Fields("scheme").Value = Mytable2.Fields("scheme").Value
+                    Mytable319.Fields("mrp").Value = Mytable2.Fields("mrp").Value
+                    Mytable319.Fields("traderate").Value = Mytable2.Fields("traderate").Value
+                    Mytable319.Fields("saletax").Value = Mytable2.Fields("saletax").Value
+                    Mytable319.Fields("purchasetax").Value = Mytable2.Fields("purchasetax").Value
+                    Mytable319.Fields("touttax").Value = Mytable2.Fields("touttax").Value
+                    Mytable319.Fields("tintax").Value = Mytable2.Fields("tintax").Value
 
-                If asProjectType = "PMSR" Then
-                    Mytable319.Fields("QuantityStrip").Value = Mytable2.Fields("QuantityStrip").Value
-                    Mytable319.Fields("QuantityTab").Value = Mytable2.Fields("QuantityTab").Value
-                End If
-                Mytable319.Update()
-                Mytable319.Update()
+                    If asProjectType = "PMSR" Then
+                        Mytable319.Fields("QuantityStrip").Value = Mytable2.Fields("QuantityStrip").Value
+                        Mytable319.Fields("QuantityTab").Value = Mytable2.Fields("QuantityTab").Value
+                    End If
+                    Mytable319.Update()
+                    Mytable319.Update()
 
-                I = I + 1
-                Mytable2.MoveNext()
-            Loop
+                    I = I + 1
+                    Mytable2.MoveNext()
+                Loop
 
             If Stck = 2 Then
                 Dbopen()

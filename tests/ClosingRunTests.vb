@@ -1,4 +1,3 @@
-Imports System.Text.RegularExpressions
 Imports pmsClosing
 
 ''' <summary>
@@ -6,36 +5,9 @@ Imports pmsClosing
 ''' reaches it: the main window's Closing, then pages 1 and 2 with their Next. It makes pms3.
 ''' </summary>
 Public Class ClosingRunTests
-    Implements IDisposable
 
     Public Sub New()
-        Dispose()
         FreshData()
-    End Sub
-
-    ''' <summary>Ends the program and removes what a run left: new year's files, the .accdb company,
-    ''' resume logs, stock statements, backups.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Restart()
-        For Each f As String In Directory.GetFiles(DataFolder).Where(Function(x) Regex.IsMatch(Path.GetFileName(x), "^(pms\w*[3-9]\.|pms1?\.accdb|pmsm1\.accdb|.*_CLOSING)", RegexOptions.IgnoreCase))
-            IO.File.Delete(f)
-        Next
-        For Each dir As String In Directory.GetDirectories(DataFolder, "P*")
-            Directory.Delete(dir, True)
-        Next
-    End Sub
-
-    ''' <summary>As a new start of the program: no forms, fresh wizard pages, nothing kept from a run.</summary>
-    Private Sub Restart()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
-        Next
-        Try : G_Con.Close() : Catch : End Try
-        Try : pmsG_con.Close() : Catch : End Try
-        common.Main()
-        pmsConstr = ""
-        dtStockverify = New DataTable
-        mldLinkTables.fileTaxDB = Nothing
     End Sub
 
     ''' <summary>From the main window's Closing button through pages 1 and 2 to page 3, whose options are
@@ -103,11 +75,10 @@ Public Class ClosingRunTests
 
     <Fact>
     Public Sub AccountWiseRunOnAnAccdbCompanyLinksTheNewSideFiles()
-        ' The same company kept in .accdb files; on Windows pmsM1 and pmsm1 are one file.
+        ' The same company kept in .accdb files.
         For Each f As String In {"pms", "PMS1"}
             IO.File.Copy(Path.Combine(DataFolder, f & ".mdb"), Path.Combine(DataFolder, f & ".accdb"))
         Next
-        IO.File.Move(Path.Combine(DataFolder, "pmsM1.accdb"), Path.Combine(DataFolder, "pmsm1.accdb"))
         databaseType = "accdb"
         Using d As New Dialogs()
             Assert.Equal("Financial Year Closing Successed...", RunClosing(True, False).lblProg.Text)

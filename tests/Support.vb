@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports pmsClosing
 
@@ -13,18 +14,36 @@ Public Module Support
     ''' <summary>The program's folder: where it looks for its data (My.Application.Info.DirectoryPath).</summary>
     Public ReadOnly DataFolder As String = Path.GetDirectoryName(GetType(common).Assembly.Location)
 
-    ''' <summary>Closes the program's forms and connections, then writes the sample data anew.</summary>
+    ''' <summary>A new start of the program on fresh sample data: the files a run made (new years,
+    ''' logs, backups) gone.</summary>
     Public Sub FreshData()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
+        Restart()
+        For Each f As String In Directory.GetFiles(DataFolder).Where(Function(x) Regex.IsMatch(x, "\.(mdb|accdb|old|bak|txt|xml|csv)$", RegexOptions.IgnoreCase))
+            IO.File.Delete(f)
         Next
-        Try : common.G_Con.Close() : Catch : End Try
-        Try : pmsCon.Close() : Catch : End Try
+        For Each d As String In Directory.GetDirectories(DataFolder).Where(Function(x) Regex.IsMatch(Path.GetFileName(x), "^(P\d{6}|OPERATION)$"))
+            Directory.Delete(d, True)
+        Next
         SampleData.Make(DataFolder)
         Environment.CurrentDirectory = DataFolder
         common.WArea = DataFolder
         common.databaseType = "mdb"
         common.openingSource = 0
+    End Sub
+
+    ''' <summary>As a new start of the program: no forms, connections closed, new wizard pages.</summary>
+    Public Sub Restart()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Try : common.G_Con.Close() : Catch : End Try
+        Try : common.pmsG_con.Close() : Catch : End Try
+        Try : pmsCon.Close() : Catch : End Try
+        common.Main()
+        common.pmsConstr = ""
+        common.dtStockverify = New DataTable
+        mldLinkTables.fileTaxDB = Nothing
+        AutoClosingData.AutoMode = False
     End Sub
 
     ''' <summary>Opens the sample company PMS1 as the company list and login do.</summary>

@@ -14,12 +14,12 @@ Public Module SampleData
         New Object() {"PmsTax1.accdb", 1, New String() {"pmstax.sql"}},
         New Object() {"pmsur1.accdb", 1, New String() {"pmsur.sql"}},
         New Object() {"pmstmp1.accdb", 1, New String() {"pmstmp.sql"}},
-        New Object() {"pmsM1.accdb", 1, New String() {"pmsm.sql"}},
+        New Object() {"pmsm1.accdb", 1, New String() {"pmsm.sql"}},
         New Object() {"PMS2.mdb", 2, New String() {"company.sql", "links.sql", "pms2_sample.sql"}},
         New Object() {"PmsTax2.accdb", 2, New String() {"pmstax.sql"}},
         New Object() {"pmsur2.accdb", 2, New String() {"pmsur.sql"}},
         New Object() {"pmstmp2.accdb", 2, New String() {"pmstmp.sql"}},
-        New Object() {"pmsM2.accdb", 2, New String() {"pmsm.sql"}},
+        New Object() {"pmsm2.accdb", 2, New String() {"pmsm.sql"}},
         New Object() {"st_pmsw.mdb", 0, New String() {"company.sql", "pmstax.sql", "pmsur.sql", "pmstmp.sql"}}
     }
 
