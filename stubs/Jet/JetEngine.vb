@@ -63,13 +63,23 @@ Namespace Global.JetStandIn
             Return ""
         End Function
 
-        ''' <summary>The existing file a Jet path names (\ as /, each part matched without regard to case).</summary>
+        ''' <summary>The existing file a Jet path names (\ as /, each part matched without regard to
+        ''' case). A relative path is taken from the current folder, else from the program's folder
+        ''' (on the users' machines the program starts in its own folder).</summary>
         Public Shared Function FindFile(ByVal jetPath As String) As String
             Dim p As String = If(jetPath, "").Trim.Replace("\", "/")
             If p = "" OrElse p.EndsWith("/") OrElse p.IndexOfAny("<>""|*?".ToCharArray) >= 0 OrElse p.Any(Function(c) AscW(c) < 32) Then
                 Throw JetError("Not a valid file name.")
             End If
-            Dim cur As String = If(p.StartsWith("/"), "/", Directory.GetCurrentDirectory())
+            If p.StartsWith("/") Then Return FindFrom("/", p, jetPath)
+            Try
+                Return FindFrom(Directory.GetCurrentDirectory(), p, jetPath)
+            Catch ex As Exception
+                Return FindFrom(AppDomain.CurrentDomain.BaseDirectory, p, jetPath)
+            End Try
+        End Function
+
+        Private Shared Function FindFrom(ByVal cur As String, ByVal p As String, ByVal jetPath As String) As String
             For Each part As String In p.Split("/"c)
                 If part = "" OrElse part = "." Then Continue For
                 Dim nxt As String = Path.Combine(cur, part)
@@ -97,7 +107,11 @@ Namespace Global.JetStandIn
             If full = FilePath Then Return "main"
             Dim schemaName As String = Nothing
             If attached.TryGetValue(full, schemaName) Then Return schemaName
-            schemaName = "jet" & (attached.Count + 1).ToString
+            Dim n As Integer = 1
+            While attached.ContainsValue("jet" & n.ToString)
+                n += 1
+            End While
+            schemaName = "jet" & n.ToString
             Using cmd As New SqliteCommand("ATTACH DATABASE @f AS " & schemaName, Cn)
                 cmd.Parameters.AddWithValue("@f", full)
                 cmd.ExecuteNonQuery()
@@ -105,6 +119,27 @@ Namespace Global.JetStandIn
             attached.Add(full, schemaName)
             Return schemaName
         End Function
+
+        ''' <summary>Detaches a linked file no link names any more, so that a name it holds no
+        ''' longer resolves there.</summary>
+        Public Sub DetachUnused(ByVal jetPath As String)
+            Dim full As String
+            Try
+                full = FindFile(jetPath)
+            Catch ex As Exception
+                Return
+            End Try
+            Dim schemaName As String = Nothing
+            If Not attached.TryGetValue(full, schemaName) Then Return
+            For Each link As Object() In Links()
+                Try
+                    If FindFile(CStr(link(1))) = full Then Return
+                Catch ex As Exception
+                End Try
+            Next
+            RunPlain("DETACH DATABASE " & schemaName)
+            attached.Remove(full)
+        End Sub
 
         ''' <summary>Attaches the file of every link in MSysLinks, so that the link's name resolves there.</summary>
         Private Sub AttachLinks()
@@ -169,7 +204,7 @@ Namespace Global.JetStandIn
             If values IsNot Nothing Then
                 For Each v As Object In values
                     Dim p As New SqliteParameter()
-                    p.Value = ToDb(v, True)
+                    p.Value = ToDb(v, translate)
                     cmd.Parameters.Add(p)
                 Next
             End If
@@ -183,6 +218,9 @@ Namespace Global.JetStandIn
                     Return cmd.ExecuteNonQuery()
                 End Using
             Catch ex As SqliteException
+                ' Jet's text for an index name a table already has (mldLinkTables matches it).
+                Dim m As Match = Regex.Match(ex.Message, "index ""?(\w+?)__(\w+)""? already exists", RegexOptions.IgnoreCase)
+                If m.Success Then Throw JetError(ex.Message & vbCrLf & "Table '" & m.Groups(1).Value & "' already has an index named '" & m.Groups(2).Value & "'.")
                 Throw JetError(ex.Message)
             End Try
         End Function
@@ -212,7 +250,13 @@ Namespace Global.JetStandIn
                         While rd.Read()
                             Dim row(rd.FieldCount - 1) As Object
                             For i As Integer = 0 To rd.FieldCount - 1
-                                row(i) = FromDb(rd.GetValue(i), res.DeclTypes(i))
+                                Dim v As Object
+                                Try
+                                    v = rd.GetValue(i)
+                                Catch ex As FormatException
+                                    v = rd.GetString(i)
+                                End Try
+                                row(i) = FromDb(v, res.DeclTypes(i))
                             Next
                             res.Rows.Add(row)
                         End While
@@ -229,7 +273,8 @@ Namespace Global.JetStandIn
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             Select Case decl
                 Case "DATETIME", "DATE"
-                    If TypeOf v Is String Then Return Date.Parse(CStr(v), CultureInfo.InvariantCulture)
+                    Dim d As Date
+                    If TypeOf v Is String AndAlso (Date.TryParse(CStr(v), CultureInfo.InvariantCulture, DateTimeStyles.None, d) OrElse Date.TryParse(CStr(v), d)) Then Return d
                 Case "BIT"
                     If Not TypeOf v Is Boolean Then Return CDbl(v) <> 0
                 Case "INTEGER", ""
@@ -239,13 +284,16 @@ Namespace Global.JetStandIn
             Return v
         End Function
 
-        ''' <summary>A value as it is stored: Date as 'yyyy-MM-dd HH:mm:ss', Boolean as -1/0.</summary>
+        ''' <summary>A value as it is stored: Date as 'yyyy-MM-dd HH:mm:ss', Boolean as -1/0; a
+        ''' parameter of the program's SQL given as dd/MM/yyyy text is stored as a date.</summary>
         Public Shared Function ToDb(ByVal v As Object, Optional ByVal fromParameter As Boolean = False) As Object
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If TypeOf v Is Date Then Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             If TypeOf v Is Boolean Then Return If(CBool(v), -1L, 0L)
             If TypeOf v Is Decimal Then Return CDbl(v)
             If TypeOf v Is Char Then Return CStr(v)
+            ' A whole Double (from Val) binds as an integer, so that it also meets a number kept as text.
+            If fromParameter AndAlso TypeOf v Is Double AndAlso Math.Floor(CDbl(v)) = CDbl(v) AndAlso Math.Abs(CDbl(v)) < 1.0E+15 Then Return CLng(v)
             If fromParameter AndAlso TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^\d{1,2}/\d{1,2}/\d{4}$") Then
                 Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             End If
