@@ -49,9 +49,3 @@ INSERT INTO saledetail (invno, pno1, batchno, expdate, quantity, freequantity, r
  ('3', 3, 'CS301', '2026-09-30 00:00:00', 10, 0, 0);
 -- Compare With P_Year (issue 7): the suppliers' bill numbers of the purchases.
 UPDATE purchase SET invno = 'AP/' || sno;
--- The receipt and the payment that paid sales 1 and 2 and purchase 1, so that the party balances of
--- the account-wise compare (party openings + documents) meet PMS1's party openings.
-INSERT INTO [money] (mno, mdate, SalesPersonNo) VALUES ('1', '2024-11-20 00:00:00', 1);
-INSERT INTO moneydetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2024-11-20 00:00:00', 2, 1800, 0, 1800, 'Cr');
-INSERT INTO voucher (mno, mdate, salespersonno) VALUES ('1', '2024-07-10 00:00:00', 0);
-INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2024-07-10 00:00:00', 3, 0, 4000, 4000, 'Dr');
