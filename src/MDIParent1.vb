@@ -223,7 +223,7 @@ Public Class MDIParent1
                         ' OldDataFile names the previous year's data. A null or empty value takes
                         ' one of the three branches that clear OnlyReport and show the same
                         ' message.
-                        PreConstr = mpReturnDynamicConstr(OldLIcNo, databaseType)
+                        PreConstr = mpReturnDynamicConstr(WArea & OldLIcNo, databaseType)
                         OnlyReport = True
                         hasGrossfield = checkField("openingbalance", "GROSS", G_Con)
                         If newMaintanance Then

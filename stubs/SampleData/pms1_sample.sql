@@ -66,3 +66,9 @@ INSERT INTO journaldetail (mno, mdate, pcode, cramount, dramount, paid, acctype)
 -- A payment voucher of 300 to Beta Healthcare, not set against a bill.
 INSERT INTO voucher (mno, mdate, salespersonno) VALUES ('1', '2025-12-01 00:00:00', 0);
 INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2025-12-01 00:00:00', 4, 0, 300, 0, 'Dr');
+-- Verification of records (issue 6): what the closing of PMS2 left in PMS1 for report mode. Page 1's
+-- maintenance ran (CLOSINGMAINTANANCE, free quantity not added) and page 3's run saved its options:
+-- current stock, party and supplier balances ticked, account-wise closing not.
+INSERT INTO parameter2 (FieldName1, FieldValue1, FiledValue2, FIELDVALUE3, FiledUsedName) VALUES
+ ('CLOSINGMAINTANANCE', 1, '0', NULL, NULL),
+ ('CLOSINGSETTINGLOG', 1, '1|PMS|1|PMS|1|PMS|0|PMS|', NULL, NULL);
