@@ -539,9 +539,8 @@ L0:
             Dim opBal As String = ReturnBalance_Closing(RsdParty1.Fields("pcode").Value.ToString, Date.Now, 1, 1)
 
             Dim arr1 As String() = Split(opBal, "|PMS|")
-            ' And binds tighter than Or. This reads as a0="0.00" Or (a0="0" And a1="0.00") Or
-            ' a1="0", and any true part skips the party.
-            If arr1(0) = "0.00" Or arr1(0) = "0" And arr1(1) = "0.00" Or arr1(1) = "0" Then
+            ' A party whose debit and credit totals are both zero is skipped.
+            If (arr1(0) = "0.00" Or arr1(0) = "0") And (arr1(1) = "0.00" Or arr1(1) = "0") Then
                 RsdParty1.MoveNext()
             Else
                 r(0) = RsdParty1.Fields("pcode").Value
@@ -705,7 +704,7 @@ L0:
             Dim opBal As String = ReturnBalance_Closing(RsdParty2.Fields("pcode").Value.ToString, Date.Now, 1, 1)
 
             Dim arr1 As String() = Split(opBal, "|PMS|")
-            If arr1(0) = "0.00" Or arr1(0) = "0" And arr1(1) = "0.00" Or arr1(1) = "0" Then
+            If (arr1(0) = "0.00" Or arr1(0) = "0") And (arr1(1) = "0.00" Or arr1(1) = "0") Then
                 RsdParty2.MoveNext()
             Else
                 r(0) = RsdParty2.Fields("pcode").Value
