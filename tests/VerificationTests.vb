@@ -120,7 +120,7 @@ Public Class VerificationTests
             saved.Columns.Add("Batchno")
             saved.Columns.Add("Qty", GetType(Double))
             saved.Rows.Add(2, "Amoxicillin 250mg Cap", "AM201", 48)
-            saved.WriteXml(Path.Combine(DataFolder, "pms1_OPENINGSTATEMENT_CLOSING.xml"), XmlWriteMode.WriteSchema)
+            saved.WriteXml(Path.Combine(DataFolder, "PMS1_OPENINGSTATEMENT_CLOSING.xml"), XmlWriteMode.WriteSchema)
             Assert.Equal({"2|Amoxicillin 250mg Cap|AM201|48|50|-2"}, ShowRecords(d, page.Label3, total).ToArray())
         End Using
 
