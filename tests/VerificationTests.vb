@@ -48,6 +48,11 @@ Public Class VerificationTests
         Pump()
     End Sub
 
+    ''' <summary>Raises a control's Click, as a click of the user does (also on a control no longer shown).</summary>
+    Private Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Clicks a "(Show Records)" link and returns the grid it opens (Nothing if none): its rows as text, its count and the colours of its cells 3 and 4.</summary>
     Private Function ShowRecords(ByVal d As Dialogs, ByVal link As Label, ByRef total As String, Optional ByRef colours As List(Of Color) = Nothing) As List(Of String)
         Dim rows As List(Of String) = Nothing
@@ -62,7 +67,7 @@ Public Class VerificationTests
                        count = v.lbltotal.Text
                        f.Close()
                    End Sub
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {EventArgs.Empty})
+        Click(link)
         total = count
         colours = seen
         Return rows
@@ -201,6 +206,7 @@ Public Class VerificationTests
         pmsInternetConnected = True
 
         Dim years() As String = Nothing
+        Dim thanks As pmsThankupage = Nothing
         Using d As New Dialogs()
             d.OnForm = Sub(f)
                            If TypeOf f Is pmsfrmfeedback Then
@@ -209,7 +215,8 @@ Public Class VerificationTests
                            ElseIf TypeOf f Is pmsThankupage Then
                                Dim t As pmsThankupage = CType(f, pmsThankupage)
                                years = {t.Label7.Text, t.Label9.Text, t.Label4.Text, t.Label6.Text}
-                               f.BeginInvoke(New MethodInvoker(AddressOf t.btnFinish.PerformClick))
+                               thanks = t
+                               f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                            End If
                        End Sub
             Dim page As New aspmsClosingPage5
@@ -217,6 +224,10 @@ Public Class VerificationTests
             Pump()
             Assert.True(page.btnFinish.Visible)
             page.btnFinish.PerformClick()
+            ' The thank-you page's Finish is clicked once the pages' modal loops have ended: under
+            ' Mono, Application.Exit inside a modal loop leaves the outer loops waiting.
+            Click(thanks.btnFinish)
+            Application.DoEvents()
         End Using
         listener.Stop()
 
