@@ -324,15 +324,11 @@ DD1:
             End If
 
 
-            ' When the stock is taken as correct, the opening stock table is emptied and refilled
-            ' from Mytable2 one row at a time, with discount held to two decimals. Strip and tab
-            ' quantities are copied only for PMSR.
-            If Stck <> 2 Then
+            ' The opening stock table is emptied and refilled from Mytable2 (the stock, as
+            ' recomputed above when it was not taken as correct) one row at a time, with discount
+            ' held to two decimals. Strip and tab quantities are copied only for PMSR.
                 sql1 = "delete * from prodstockopening"
                 G_Con.Execute(sql1)
-            End If
-            If Stck = 2 Then
-            Else
                 Dbopen()
                 Dim cou As Integer
                 Ff = 0
@@ -376,7 +372,6 @@ DD1:
                     I = I + 1
                     Mytable2.MoveNext()
                 Loop
-            End If
 
             If Stck = 2 Then
                 Dbopen()
@@ -1210,7 +1205,7 @@ qqeer:
                     balance = ReturnBalance(PC, d2.AddDays(+1), 1, 1)
                 Else
                     If partyclose.Fields("accounttype").Value = 20 Then
-
+                        balance = 0
                     Else
 
                         ' Accounts 8, 9 and 10 take their amount over the old year range d1 to d2
@@ -1225,7 +1220,7 @@ qqeer:
                                     balance = ReturnFreightBalance(PC, d1, d2)
                                 Else
                                     If PC = 4 Then
-
+                                        balance = 0
                                     Else
 
                                         balance = ReturnBalance(PC, d2.AddDays(+1), 1, 1)
