@@ -27,6 +27,9 @@ Public Class VerificationTests
         common.pmsClosingPage5 = Nothing
         common.dtStockverify = New DataTable
         common.dmFileContent = ""
+        ' The options page 3's run saved when it closed PMS2 into PMS1: current stock, party and
+        ' supplier balances ticked, account-wise closing not.
+        Exec("PMS1.mdb", "insert into parameter2 (FieldName1, FieldValue1, FiledValue2) values ('CLOSINGSETTINGLOG', 1, '1|PMS|1|PMS|1|PMS|0|PMS|')")
     End Sub
 
     Private Sub Exec(ByVal dataFile As String, ByVal sql As String)

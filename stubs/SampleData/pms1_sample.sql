@@ -72,9 +72,7 @@ INSERT INTO groupaccount (groupaccno, accountbook) VALUES (20, 'B');
 INSERT INTO party (pcode, pname, accounttype, dropening, cropening, billwisedetail, yearfrom) VALUES
  (6, 'State Bank', 12, 5000, 0, 0, '2025-04-01 00:00:00'),
  (7, 'Branch Account', 20, 0, 0, 0, '2025-04-01 00:00:00');
--- Verification of records (issue 6): what the closing of PMS2 left in PMS1 for report mode. Page 1's
--- maintenance ran (CLOSINGMAINTANANCE, free quantity not added) and page 3's run saved its options:
--- current stock, party and supplier balances ticked, account-wise closing not.
+-- Verification of records (issue 6): page 1's maintenance ran before PMS2 was closed into PMS1
+-- (CLOSINGMAINTANANCE, free quantity not added), so "Verification Of Records" shows page 5.
 INSERT INTO parameter2 (FieldName1, FieldValue1, FiledValue2, FIELDVALUE3, FiledUsedName) VALUES
- ('CLOSINGMAINTANANCE', 1, '0', NULL, NULL),
- ('CLOSINGSETTINGLOG', 1, '1|PMS|1|PMS|1|PMS|0|PMS|', NULL, NULL);
+ ('CLOSINGMAINTANANCE', 1, '0', NULL, NULL);
