@@ -2,6 +2,7 @@ Option Strict On
 Option Explicit On 
 
 Imports pmsClosing.pms
+Imports System.Data.OleDb
 
 
 ''' <summary>
@@ -52,4 +53,21 @@ Public Module AutoClosingData
     ''' Starts empty, and nothing in this module fills it.
     ''' </summary>
     Public AutoLinkedCompanies As New List(Of String)
+
+    ''' <summary>
+    ''' Link With Previous Year: the companylist of the file on con (the new year's, at the end of
+    ''' page 3's run) is left holding the companies chosen on newclosingfrm, by their companyno.
+    ''' </summary>
+    Public Sub LinkWithPreviousYear(ByVal con As ADODB.Connection)
+        Dim oCon As New OleDbConnection(con.ConnectionString)
+        oCon.Open()
+        Dim oComm As New OleDbCommand("delete from companylist", oCon)
+        oComm.ExecuteNonQuery()
+        For Each company As String In AutoLinkedCompanies
+            oComm = New OleDbCommand("insert into companylist (companyno) values (?)", oCon)
+            oComm.Parameters.AddWithValue("?", CInt(Split(company, "|PMS|")(0)))
+            oComm.ExecuteNonQuery()
+        Next
+        oCon.Close()
+    End Sub
 End Module

@@ -1564,6 +1564,7 @@ Dok1:
 
         rjstr = ("insert into parameter2(FieldName1, FieldValue1, FiledValue2) values('CLOSINGSETTINGLOG',1,'" & strLog & "')")
         G_Con.Execute(rjstr)
+        If AutoClosingData.AutoMode And AutoClosingData.Linkwithpy Then AutoClosingData.LinkWithPreviousYear(G_Con)
 
         If pmsClosingPage4 Is Nothing Then
             pmsClosingPage4 = New aspmsClosingPage4()

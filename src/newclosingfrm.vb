@@ -236,9 +236,9 @@ Public Class newclosingfrm
         ' Placeholder "0" keeps "in ()" from being empty, which would be invalid SQL.
         If selectedCompanyNos = "" Then selectedCompanyNos = "0"
 
-        ' Only the data file name has its quotes doubled; the company numbers are joined as read
-        ' from companylist.
-        Dim sqlstr As String = "select * from master where datafile='" & Replace(currentCompanyDataFile, "'", "''") & "' or companyno in (" & selectedCompanyNos & ") order by companyno desc"
+        ' master.datafile holds the name with its leading backslash ("\PMS1"). Only the data file
+        ' name has its quotes doubled; the company numbers are joined as read from companylist.
+        Dim sqlstr As String = "select * from master where datafile='\" & Replace(currentCompanyDataFile, "'", "''") & "' or companyno in (" & selectedCompanyNos & ") order by companyno desc"
         previousCompanies.Open(sqlstr, pmsConnection, 3, 2)
 
         ' A single row is checked by default even when the companylist of the current data file

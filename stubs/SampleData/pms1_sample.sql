@@ -72,3 +72,5 @@ INSERT INTO groupaccount (groupaccno, accountbook) VALUES (20, 'B');
 INSERT INTO party (pcode, pname, accounttype, dropening, cropening, billwisedetail, yearfrom) VALUES
  (6, 'State Bank', 12, 5000, 0, 0, '2025-04-01 00:00:00'),
  (7, 'Branch Account', 20, 0, 0, 0, '2025-04-01 00:00:00');
+-- Automatic closing (issue 8): PMS1 is linked with its previous year, company 1 (\PMS2).
+INSERT INTO CompanyList (companyno) VALUES (1);
