@@ -314,7 +314,7 @@ Partial Module common
                     Dim pm As String = diar1_2(dv)
                     Dim keep As String = pm
                 Else
-                    System.IO.File.Copy(diar1_2(dv), backupx & "\" & diar1_2(dv).Substring(diar1_2(dv).LastIndexOf("\") + 1).ToString, True)
+                    System.IO.File.Copy(diar1_2(dv), backupx & "\" & Path.GetFileName(diar1_2(dv)), True)
                 End If
                 i += 1
                 Application.DoEvents()
