@@ -78,3 +78,5 @@ UPDATE purchase SET invno = 'AP/' || sno;
 -- (CLOSINGMAINTANANCE, free quantity not added), so "Verification Of Records" shows page 5.
 INSERT INTO parameter2 (FieldName1, FieldValue1, FiledValue2, FIELDVALUE3, FiledUsedName) VALUES
  ('CLOSINGMAINTANANCE', 1, '0', NULL, NULL);
+-- Automatic closing (issue 8): PMS1 is linked with its previous year, company 1 (\PMS2).
+INSERT INTO CompanyList (companyno) VALUES (1);
