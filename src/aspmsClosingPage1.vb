@@ -24,7 +24,7 @@ Public Class aspmsClosingPage1
         If System.IO.File.Exists(getoldMdbTemp & "_CLOSINGLOG.txt") Then
             fileRead = Split(My.Computer.FileSystem.ReadAllText(getoldMdbTemp & "_CLOSINGLOG.txt"), ":PMS:")
         End If
-        ClosingFlag = ""
+        ClosingFlag = "1"
 
         hasGrossfield = checkField("openingbalance", "GROSS", G_Con)
 
@@ -105,7 +105,6 @@ Public Class aspmsClosingPage1
             lblProg.Text = "Re-Arrange Processing..."
             lblProg.Update()
             CopyDb()
-            dmFileContent = dmFileContent & vbNewLine & "Re-Arrange : Done"
         End If
 
         ' A year marked closed stops page 3's run at once; Reclose clears the mark so the run goes
@@ -113,26 +112,21 @@ Public Class aspmsClosingPage1
         If CheckBox1.Checked And Mytable1000.RecordCount > 0 Then
             Mytable1000.Fields("closing").Value = False
             Mytable1000.Update()
-            dmFileContent = dmFileContent & vbNewLine & "Reclose : Yes"
         End If
 
         If chk1.Checked Or chk2.Checked Or chk3.Checked Or chk4.Checked Or chk5.Checked Then
             lblProg.Text = "Updating and Cleaning Of Current Database..."
             lblProg.Update()
-            dmFileContent = dmFileContent & vbNewLine & "-------------------< Updating and Cleaning Of Database >----------------"
             Dim oCon As New OleDbConnection(G_Con.ConnectionString)
             oCon.Open()
             If chk1.Checked Then
                 ExecuteOnCurrentFile(oCon, "update prodstockopening set quantity = quantity + quantityfree, quantityfree = ? where quantityfree <> ?", 0, 0)
-                dmFileContent = dmFileContent & vbNewLine & "1. Add Opening Free Quantity In Opening Quantity."
             End If
             If chk3.Checked Then
                 ExecuteOnCurrentFile(oCon, "update stock set quantity = ? where quantity < ?", 0, 0)
-                dmFileContent = dmFileContent & vbNewLine & "3. Set Quantity = 0, In Case Stock Found Negative."
             End If
             If chk4.Checked Then
                 ExecuteOnCurrentFile(oCon, "update stock set quantity = ?", 0)
-                dmFileContent = dmFileContent & vbNewLine & "4. Set All Quantity = 0 Of Stock."
             End If
             ' Batches are deleted after 3 and 4, so a quantity they set to 0 goes too.
             If chk2.Checked Then
@@ -140,16 +134,13 @@ Public Class aspmsClosingPage1
                     ' A batch of quantity 0 stays when it is its product's last one: every other
                     ' batch of the product is 0 too and has a lower batch number.
                     ExecuteOnCurrentFile(oCon, "delete from stock where quantity = ? and exists (select t.pno1 from stock as t where t.pno1 = stock.pno1 and (t.quantity <> ? or t.batchno > stock.batchno))", 0, 0)
-                    dmFileContent = dmFileContent & vbNewLine & "2. Delete All Those Batches Which Have Zero (0) Quantity, Leaving The Last Batch Of A Product."
                 Else
                     ExecuteOnCurrentFile(oCon, "delete from stock where quantity = ?", 0)
-                    dmFileContent = dmFileContent & vbNewLine & "2. Delete All Those Batches Which Have Zero (0) Quantity."
                 End If
             End If
             If chk5.Checked Then
                 ExecuteOnCurrentFile(oCon, "delete from stock")
                 ExecuteOnCurrentFile(oCon, "delete from prodstockopening")
-                dmFileContent = dmFileContent & vbNewLine & "5. Delete/Clear All Stocks And Opening Stocks."
             End If
 
             ' MDIParent1 and page 5 read this row: FieldValue1 = 1 says the cleaning ran,
@@ -160,7 +151,6 @@ Public Class aspmsClosingPage1
             lblProg.Text = ""
         End If
 
-        ClosingFlag = "1"
         Me.Hide()
         If pmsClosingPage2 Is Nothing OrElse pmsClosingPage2.IsDisposed Then pmsClosingPage2 = New aspmsClosingPage2
         pmsClosingPage2.Show()
