@@ -88,7 +88,7 @@ Public Class WizardTests
 
     <Fact>
     Public Sub CleaningOptionsChangeTheStockAndLeaveTheMaintenanceRow()
-        Exec("PMS1.mdb", "delete from stock", "delete from prodstockopening",
+        Exec("PMS1.mdb", "delete from stock", "delete from prodstockopening", "delete from parameter2 where FieldName1 = 'CLOSINGMAINTANANCE'",
              "insert into stock (pno1, batchno, quantity) values (1, 'A1', -5), (1, 'A2', 10), (2, 'B1', 0), (2, 'B2', 0), (3, 'C1', 0), (3, 'C2', 7)",
              "insert into prodstockopening (pno1, batchno, quantity, quantityfree) values (1, 'A1', 100, 5), (2, 'B1', 50, 0)")
         Const stock As String = "select pno1, batchno, quantity from stock order by pno1, batchno"
