@@ -808,13 +808,14 @@ L0:
         ' 9 pm on the same day write the same file.
         My.Computer.FileSystem.WriteAllText("_CLOSINGLOG_" & Format(Now, "ddMMyyyyhh") & ".txt", dmFileContent, False)
 
-        ' The form is hidden, not closed, while the next screen is shown modally.
+        ' The form is hidden, not closed, while the next screen is shown (the thank-you page not
+        ' modally: under Mono a modal loop takes its Application.Exit for itself).
         Me.Hide()
 
         If AutoClosingData.AutoMode = True Then
             Dim frm As New pmsThankupage
             frm.Owner = MDIParent1JK
-            frm.ShowDialog()
+            frm.Show()
         Else
             Dim pmsfrfeed As New pmsfrmfeedback
             pmsfrfeed.Owner = MDIParent1JK

@@ -20,12 +20,13 @@ Public Class pmsfrmfeedback
     End Sub
 
     ''' <summary>
-    ''' Hides this page and shows the thank-you page modally, as the verification page does.
+    ''' Closes this page and shows the thank-you page, as the verification page does, outside any
+    ''' modal loop: under Mono a modal loop takes the thank-you page's Application.Exit for itself.
     ''' </summary>
     Private Sub dmShowThankYou()
-        Me.Hide()
+        Me.Close()
         Dim frm As New pmsThankupage
         frm.Owner = MDIParent1JK
-        frm.ShowDialog()
+        frm.Show()
     End Sub
 End Class

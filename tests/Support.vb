@@ -21,7 +21,7 @@ Public Module Support
         For Each f As String In Directory.GetFiles(DataFolder).Where(Function(x) Regex.IsMatch(x, "\.(mdb|accdb|old|bak|txt|xml|csv)$", RegexOptions.IgnoreCase))
             IO.File.Delete(f)
         Next
-        For Each d As String In Directory.GetDirectories(DataFolder).Where(Function(x) Regex.IsMatch(Path.GetFileName(x), "^(P\d{6}|OPERATION)$"))
+        For Each d As String In Directory.GetDirectories(DataFolder).Where(Function(x) Regex.IsMatch(Path.GetFileName(x), "^(P\d{6}(\d{6})?|OPERATION|Operation)$"))
             Directory.Delete(d, True)
         Next
         SampleData.Make(DataFolder)

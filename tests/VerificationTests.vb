@@ -215,11 +215,6 @@ Public Class VerificationTests
                            If TypeOf f Is pmsfrmfeedback Then
                                CType(f, pmsfrmfeedback).txtFeedback.Text = "All figures agree"
                                f.BeginInvoke(New MethodInvoker(AddressOf CType(f, pmsfrmfeedback).btnSubmit.PerformClick))
-                           ElseIf TypeOf f Is pmsThankupage Then
-                               Dim t As pmsThankupage = CType(f, pmsThankupage)
-                               years = {t.Label7.Text, t.Label9.Text, t.Label4.Text, t.Label6.Text}
-                               thanks = t
-                               f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                            End If
                        End Sub
             Dim page As New aspmsClosingPage5
@@ -227,8 +222,8 @@ Public Class VerificationTests
             Pump()
             Assert.True(page.btnFinish.Visible)
             page.btnFinish.PerformClick()
-            ' The thank-you page's Finish is clicked once the pages' modal loops have ended: under
-            ' Mono, Application.Exit inside a modal loop leaves the outer loops waiting.
+            thanks = Application.OpenForms.OfType(Of pmsThankupage).Single()
+            years = {thanks.Label7.Text, thanks.Label9.Text, thanks.Label4.Text, thanks.Label6.Text}
             Click(thanks.btnFinish)
             Application.DoEvents()
         End Using

@@ -31,6 +31,8 @@ Public Module SampleData
     Public Sub Make(ByVal folder As String)
         Dim fullFolder As String = Path.GetFullPath(folder)
         Directory.CreateDirectory(fullFolder)
+        ' The main application's working folder, where Re-Arrange (CopyDb) writes its error file.
+        Directory.CreateDirectory(Path.Combine(fullFolder, "Operation"))
         Dim scriptFolder As String = Path.Combine(Path.GetDirectoryName(GetType(SampleData).Assembly.Location), "SampleData")
         For Each f As Object() In Files
             Dim target As String = Path.Combine(fullFolder, CStr(f(0)))
