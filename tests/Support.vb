@@ -39,6 +39,10 @@ Public Module Support
         Try : common.G_Con.Close() : Catch : End Try
         Try : common.pmsG_con.Close() : Catch : End Try
         Try : pmsCon.Close() : Catch : End Try
+        ' The shared recordsets (Dbopen, and the previous year's DbopenP) start anew, as at a start.
+        For Each f As FieldInfo In GetType(common).GetFields(BindingFlags.Public Or BindingFlags.Static).Where(Function(x) x.FieldType Is GetType(ADODB.Recordset))
+            f.SetValue(Nothing, New ADODB.Recordset)
+        Next
         common.Main()
         common.pmsConstr = ""
         common.dtStockverify = New DataTable
