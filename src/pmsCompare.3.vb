@@ -67,7 +67,8 @@ Partial Public Class pmsCompare
         Return ""
     End Function
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        CType(MdiParent, MDIParent1).Button2.Visible = True
+        ' Opened by a host (clsClosingMain.pmsOpenCompare) it has no main window of this program.
+        If TypeOf MdiParent Is MDIParent1 Then CType(MdiParent, MDIParent1).Button2.Visible = True
 
         Me.Close()
     End Sub

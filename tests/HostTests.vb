@@ -33,7 +33,7 @@ Public Class HostTests
     End Sub
 
     <Fact>
-    Public Sub CompareShowsThePreviousAndCurrentYear()
+    Public Sub CompareShowsThePreviousAndCurrentYearAndCancelLeavesTheHost()
         Using d As New Dialogs()
             OpenCompare()
             Dim compare As pmsCompare = Application.OpenForms.OfType(Of pmsCompare).Single()
@@ -42,6 +42,10 @@ Public Class HostTests
             Assert.Equal("01/04/2024", compare.txtNfinfromyear.Text)
             Assert.Equal("01/04/2025", compare.lblFinfromyear.Text)
             Assert.Empty(d.Texts)
+            ' Its Cancel closes it and leaves the host open.
+            compare.btnCancel.PerformClick()
+            Assert.True(compare.IsDisposed)
+            Assert.Equal({host}, Application.OpenForms.Cast(Of Form).ToArray())
         End Using
     End Sub
 
