@@ -36,10 +36,6 @@ Public Class AutoClosingTests
         Assert.All(Application.OpenForms.Cast(Of Form), Sub(f) Assert.True(f.IsDisposed, f.Name))
     End Sub
 
-    Private Function Rows(ByVal dataFile As String, ByVal sql As String) As String()
-        Return Query(dataFile, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, Format(v, "dd/MM/yyyy"), Convert.ToString(v))))).ToArray()
-    End Function
-
     <Fact>
     Public Sub UnattendedRunGoesFromTheFormToTheEndOfTheProgram()
         Using d As New Dialogs()

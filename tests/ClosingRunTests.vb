@@ -29,18 +29,6 @@ Public Class ClosingRunTests
         Return page3
     End Function
 
-    Private Sub Exec(ByVal dataFile As String, ByVal sql As String)
-        Dim con As New ADODB.Connection
-        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
-        con.Execute(sql)
-        con.Close()
-    End Sub
-
-    ''' <summary>The rows of a query as "a|b|c" texts.</summary>
-    Private Function Rows(ByVal dataFile As String, ByVal sql As String) As String()
-        Return Query(dataFile, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, Format(v, "dd/MM/yyyy"), Convert.ToString(v))))).ToArray()
-    End Function
-
     Private Sub AssertTransactionTablesEmpty(ByVal dataFile As String)
         For Each t As String In {"sale", "saledetail", "purchase", "purchasedetail", "money", "moneydetail", "journal", "journaldetail", "voucher", "voucherdetail"}
             Assert.Equal({t & "|0"}, Rows(dataFile, "select '" & t & "', count(*) from [" & t & "]"))

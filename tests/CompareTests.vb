@@ -11,16 +11,6 @@ Public Class CompareTests
         If Directory.Exists(LogFolder) Then Directory.Delete(LogFolder, True)
     End Sub
 
-    ''' <summary>Runs statements on a data file of the program's folder through the engine.</summary>
-    Private Shared Sub Exec(ByVal dataFile As String, ParamArray sqls() As String)
-        Dim con As New ADODB.Connection
-        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
-        For Each sql As String In sqls
-            con.Execute(sql)
-        Next
-        con.Close()
-    End Sub
-
     ''' <summary>
     ''' PMS2 changed since it was closed into PMS1: sale 3 (opening S25-3, 1500) part paid, a new unpaid
     ''' sale 4 to a party PMS1 lacks, batch CS301 closed at 25 (opening 30), a new batch AM202. PMS1 has

@@ -10,16 +10,6 @@ Public Class LoginMainTests
         FreshData()
     End Sub
 
-    ''' <summary>Runs statements on a data file of the program's folder through the engine.</summary>
-    Private Sub Exec(ByVal dataFile As String, ByVal ParamArray sqls() As String)
-        Dim con As New ADODB.Connection
-        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
-        For Each sql As String In sqls
-            con.Execute(sql)
-        Next
-        con.Close()
-    End Sub
-
     Private Function OpenLogin() As LoginForm1
         Dim list As New JK_FrmOrgList
         list.Show()

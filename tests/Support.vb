@@ -76,6 +76,21 @@ Public Module Support
         Return dt
     End Function
 
+    ''' <summary>The rows of a query as "a|b|c" texts, dates as dd/MM/yyyy.</summary>
+    Public Function Rows(ByVal dataFile As String, ByVal sql As String) As String()
+        Return Query(dataFile, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, Format(v, "dd/MM/yyyy"), Convert.ToString(v))))).ToArray()
+    End Function
+
+    ''' <summary>Runs statements on a data file of the program's folder, through the engine.</summary>
+    Public Sub Exec(ByVal dataFile As String, ByVal ParamArray sqls() As String)
+        Dim con As New ADODB.Connection
+        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
+        For Each sql As String In sqls
+            con.Execute(sql)
+        Next
+        con.Close()
+    End Sub
+
     ''' <summary>Lets pending window messages and timers run for a while.</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 200)
         Dim until As Date = Now.AddMilliseconds(milliseconds)

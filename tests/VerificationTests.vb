@@ -32,13 +32,6 @@ Public Class VerificationTests
         Exec("PMS1.mdb", "insert into parameter2 (FieldName1, FieldValue1, FiledValue2) values ('CLOSINGSETTINGLOG', 1, '1|PMS|1|PMS|1|PMS|0|PMS|')")
     End Sub
 
-    Private Sub Exec(ByVal dataFile As String, ByVal sql As String)
-        Dim con As New ADODB.Connection
-        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
-        con.Execute(sql)
-        con.Close()
-    End Sub
-
     ''' <summary>Logs into PMS1 as the user does, opens the menu and clicks "Verification Of Records".</summary>
     Private Sub OpenVerification(ByVal d As Dialogs)
         Dim list As New JK_FrmOrgList

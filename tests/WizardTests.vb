@@ -11,19 +11,9 @@ Public Class WizardTests
         FreshData()
     End Sub
 
-    ''' <summary>Runs statements on a data file of the program's folder through the engine.</summary>
-    Private Sub Exec(ByVal dataFile As String, ByVal ParamArray sqls() As String)
-        Dim con As New ADODB.Connection
-        con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(DataFolder, dataFile))
-        For Each sql As String In sqls
-            con.Execute(sql)
-        Next
-        con.Close()
-    End Sub
-
     ''' <summary>The rows of a query on PMS1 as "a|b|c" texts.</summary>
     Private Function Rows(ByVal sql As String) As String()
-        Return Query("PMS1.mdb", sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) Convert.ToString(v)))).ToArray()
+        Return Support.Rows("PMS1.mdb", sql)
     End Function
 
     ''' <summary>Shows a new page 1 on PMS1, as Fin Year Closing does, ticks the named boxes and
