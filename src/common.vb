@@ -483,7 +483,7 @@ Partial Module common
                 Application.DoEvents()
                 lbxStatus.Update()
                 ProgBar1.Update()
-                System.IO.File.Copy(imgfiles(ii), st & "\" & imgfiles(ii).Substring(imgfiles(ii).LastIndexOf("\") + 1).ToString, True)
+                System.IO.File.Copy(imgfiles(ii), st & "\" & Path.GetFileName(imgfiles(ii)), True)
                 i += 1
 
                 Application.DoEvents()

@@ -44,11 +44,18 @@ Public Class WizardTests
         page1.btnNext.PerformClick()
         Assert.False(page1.Visible)
         Assert.True(pmsClosingPage2.Visible)
-        pmsClosingPage2.btnNext.PerformClick()
+        pmsClosingPage2.cbFullBackup.Checked = True
+        Dim programFiles() As String = Directory.GetFiles(DataFolder).Select(Function(f) Path.GetFileName(f)).ToArray()
+        Using New Dialogs()
+            pmsClosingPage2.btnNext.PerformClick()
+        End Using
         Dim backup As String = Rows("select BAckupPath from company")(0)
         Assert.Equal(backup, pmsBackupPath)
         Assert.True(IO.File.Exists(Replace(backup, "\", "/") & "/PMS1.mdb"))
         Assert.Equal("Backup Completed...", pmsClosingPage2.lblStatus.Text)
+        ' Full Backup: every file of the program's folder in P<ddMMyy>.
+        Dim full As String = Path.Combine(DataFolder, "P" & Format(Now, "ddMMyy"))
+        Assert.Equal(programFiles.OrderBy(Function(f) f), Directory.GetFiles(full).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
 
         Dim page3 As aspmsClosingPage3 = pmsClosingPage3
         Assert.True(page3.Visible And Not pmsClosingPage2.Visible)
@@ -74,6 +81,7 @@ Public Class WizardTests
         Assert.Equal(1, Split(dmFileContent, "< Datafile BackUp >").Length - 1)
         Assert.Equal("1:PMS:2", ClosingFlag)
         Directory.Delete(Replace(backup, "\", "/"), True)
+        Directory.Delete(full, True)
     End Sub
 
     <Fact>
