@@ -97,7 +97,7 @@ Module K_Mod_OPT_GROUP_FUNCTION
             pmsOpenConnection = pmsCon
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
-            Application.Exit()
+            End
             pmsOpenConnection = Nothing
         End Try
     End Function

@@ -48,4 +48,25 @@ Public Class StartTests
         End Using
     End Sub
 
+    ''' <summary>Open on a company whose data file is missing: its message, then the program ends.
+    ''' The program runs as its own process here (its end is the process's), clicked through X by
+    ''' xdotool as a user would.</summary>
+    <Fact>
+    Public Sub OpenOnACompanyWithoutItsDataFileEndsTheProgramAfterTheMessage()
+        Exec("pms.mdb", "insert into [master] (companyno, [name], datafile) values (3, 'Gone (26-27)', '\PMS9')")
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", "pmsClosing.exe") With {.WorkingDirectory = DataFolder, .UseShellExecute = False})
+        Try
+            Click("&Open")
+            Click("OK")
+            Assert.True(program.WaitForExit(20000))
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>Waits for a visible window of that name and clicks it.</summary>
+    Private Shared Sub Click(ByVal name As String)
+        Process.Start("xdotool", "search --sync --onlyvisible --name ""^" & name & "$"" mousemove --window %1 10 10 click 1").WaitForExit(20000)
+    End Sub
+
 End Class
