@@ -52,7 +52,7 @@ Public Class ClosingRunTests
                      Rows("pms3.mdb", "select pno1, batchno, expdate, quantity from prodstockopening order by pno1, batchno"))
         ' The old year ends in 2026: its bills are "..26-n"; the fully paid sale 1 and purchase 1 are
         ' not there; the openings carried from 2024-25 (S25-3, B25-2) go on, unpaid.
-        Assert.Equal({"B25-2|3|0|2000", "B26-2|4||1200", "JD26-1|1|100|", "M26-1|2||500", "S25-3|1|1500|0", "S26-2|2|2000|", "S26-3|1|800|", "VH26-1|4|300|"},
+        Assert.Equal({"B25-2|3|0|2000", "B26-2|4|0|1200", "JD26-1|1|100|0", "M26-1|2|0|500", "S25-3|1|1500|0", "S26-2|2|2000|0", "S26-3|1|800|0", "VH26-1|4|300|0"},
                      Rows("pms3.mdb", "select no1, pcode, dramount, cramount from openingbalance order by no1"))
         Assert.Equal({"1|2400|0", "2|2000|500", "3|0|2000", "4|300|1200", "5|0|0", "6|5000|0", "7|0|0"},
                      Rows("pms3.mdb", "select pcode, dropening, cropening from party order by pcode"))

@@ -78,6 +78,11 @@ Public Class CompareTests
 
             cmp.btnNext.PerformClick()
             Assert.Contains("Accounts And Stocks Has Been Updated Successfully.", d.Texts)
+
+            ' A part payment of sale 4 after the Accept that added its bill: found as a change.
+            Exec("PMS2.mdb", "UPDATE sale SET paid=200 WHERE invno='4'")
+            cmp.btnShow.PerformClick()
+            Assert.Equal({"SALE|4|700.00|200.00|700.00|0.00|MODIFIED"}, Cells(cmp.dg1, "Type", "Entry No", "CL Gross", "CL Paid", "OP Gross", "OP Paid", "Action"))
         End Using
 
         Assert.Equal({"B25-2|2000", "S25-3|500", "S25-4|700"}, Query("PMS1.mdb", "select no1, iif(dramount>0, dramount, cramount) from openingbalance order by no1").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1)).ToArray())

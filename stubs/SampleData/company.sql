@@ -1,6 +1,8 @@
 -- Company data file pmsN.mdb and the Re-Arrange template st_pmsw.mdb: every table and column the
 -- program's code names (tables of the side files excepted: pmstax.sql, pmsur.sql, pmstmp.sql).
--- Tables the code opens by name but whose columns it never names get one column, sno.
+-- Tables the code opens by name but whose columns it never names get one column, sno. Number columns
+-- default to 0, as Access gives them (a row the program inserts without one, e.g. a batch or a bill
+-- that Compare With P_Year's Accept adds, gets 0, not Null).
 -- Indexes are the ones the code Seeks by, named <table>__<index>.
 CREATE TABLE [company] (
   [name] TEXT COLLATE NOCASE,
@@ -20,30 +22,30 @@ CREATE TABLE [company] (
   OldDataFile TEXT COLLATE NOCASE
 );
 CREATE TABLE [Operator] (
-  sno INTEGER,
+  sno INTEGER DEFAULT 0,
   UserName TEXT COLLATE NOCASE,
   [password] TEXT COLLATE NOCASE,
-  pcode INTEGER,
-  [group] INTEGER,
+  pcode INTEGER DEFAULT 0,
+  [group] INTEGER DEFAULT 0,
   Autocomplete BIT,
   Savepassword BIT
 );
 CREATE TABLE [OperatorGroup] (
-  sno INTEGER,
+  sno INTEGER DEFAULT 0,
   GroupName TEXT COLLATE NOCASE
 );
 CREATE TABLE [config] (
-  [user] INTEGER,
+  [user] INTEGER DEFAULT 0,
   sysname TEXT COLLATE NOCASE
 );
 CREATE TABLE [parameter] (
-  RoundedValue INTEGER,
+  RoundedValue INTEGER DEFAULT 0,
   BarCodeActive BIT,
   showcurrencybox BIT
 );
 CREATE TABLE [parameter2] (
   FieldName1 TEXT COLLATE NOCASE,
-  FieldValue1 INTEGER,
+  FieldValue1 INTEGER DEFAULT 0,
   FiledValue2 TEXT COLLATE NOCASE,
   FIELDVALUE3 TEXT COLLATE NOCASE,
   FiledUsedName TEXT COLLATE NOCASE
@@ -53,314 +55,314 @@ CREATE TABLE [StateMaster] (
   StateName TEXT COLLATE NOCASE
 );
 CREATE TABLE [CompanyList] (
-  companyno INTEGER
+  companyno INTEGER DEFAULT 0
 );
 CREATE TABLE [groupaccount] (
-  groupaccno INTEGER,
+  groupaccno INTEGER DEFAULT 0,
   accountbook TEXT COLLATE NOCASE
 );
 CREATE TABLE [party] (
-  pcode INTEGER,
+  pcode INTEGER DEFAULT 0,
   pname TEXT COLLATE NOCASE,
   address1 TEXT COLLATE NOCASE,
   address2 TEXT COLLATE NOCASE,
   city TEXT COLLATE NOCASE,
   [state] TEXT COLLATE NOCASE,
   bstno TEXT COLLATE NOCASE,
-  accounttype INTEGER,
-  dropening DOUBLE,
-  cropening DOUBLE,
-  billwisedetail INTEGER,
+  accounttype INTEGER DEFAULT 0,
+  dropening DOUBLE DEFAULT 0,
+  cropening DOUBLE DEFAULT 0,
+  billwisedetail INTEGER DEFAULT 0,
   yearfrom DATETIME
 );
 CREATE TABLE [product] (
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   pname TEXT COLLATE NOCASE,
-  pack1 DOUBLE,
-  pack2 DOUBLE,
-  mrp DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE
+  pack1 DOUBLE DEFAULT 0,
+  pack2 DOUBLE DEFAULT 0,
+  mrp DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0
 );
 CREATE TABLE [stock] (
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE,
-  instrate DOUBLE,
-  netrate DOUBLE,
-  excise DOUBLE,
-  cstsuffered DOUBLE,
-  discount DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0,
+  instrate DOUBLE DEFAULT 0,
+  netrate DOUBLE DEFAULT 0,
+  excise DOUBLE DEFAULT 0,
+  cstsuffered DOUBLE DEFAULT 0,
+  discount DOUBLE DEFAULT 0,
   scheme TEXT COLLATE NOCASE,
-  mrp DOUBLE,
-  traderate DOUBLE,
-  saletax DOUBLE,
-  purchasetax DOUBLE,
-  touttax DOUBLE,
-  tintax DOUBLE,
+  mrp DOUBLE DEFAULT 0,
+  traderate DOUBLE DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
+  purchasetax DOUBLE DEFAULT 0,
+  touttax DOUBLE DEFAULT 0,
+  tintax DOUBLE DEFAULT 0,
   entdate DATETIME,
-  newmrp DOUBLE,
-  newsalerate DOUBLE
+  newmrp DOUBLE DEFAULT 0,
+  newsalerate DOUBLE DEFAULT 0
 );
 CREATE TABLE [prodstockopening] (
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE,
-  instrate DOUBLE,
-  netrate DOUBLE,
-  excise DOUBLE,
-  cstsuffered DOUBLE,
-  discount DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0,
+  instrate DOUBLE DEFAULT 0,
+  netrate DOUBLE DEFAULT 0,
+  excise DOUBLE DEFAULT 0,
+  cstsuffered DOUBLE DEFAULT 0,
+  discount DOUBLE DEFAULT 0,
   scheme TEXT COLLATE NOCASE,
-  mrp DOUBLE,
-  traderate DOUBLE,
-  saletax DOUBLE,
-  purchasetax DOUBLE,
-  touttax DOUBLE,
-  tintax DOUBLE
+  mrp DOUBLE DEFAULT 0,
+  traderate DOUBLE DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
+  purchasetax DOUBLE DEFAULT 0,
+  touttax DOUBLE DEFAULT 0,
+  tintax DOUBLE DEFAULT 0
 );
 CREATE TABLE [openingbalance] (
   [type] TEXT COLLATE NOCASE,
   no1 TEXT COLLATE NOCASE,
-  pcode INTEGER,
+  pcode INTEGER DEFAULT 0,
   [date] DATETIME,
   duedate DATETIME,
-  dramount DOUBLE,
-  cramount DOUBLE,
-  paid DOUBLE,
-  gross DOUBLE,
+  dramount DOUBLE DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
   narration TEXT COLLATE NOCASE,
-  SalesPersonNo INTEGER,
+  SalesPersonNo INTEGER DEFAULT 0,
   SeriesName TEXT COLLATE NOCASE,
-  taxamount DOUBLE
+  taxamount DOUBLE DEFAULT 0
 );
 CREATE TABLE [sale] (
   invno TEXT COLLATE NOCASE,
   invdate DATETIME,
   duedate DATETIME,
-  pcode INTEGER,
-  gross DOUBLE,
-  paid DOUBLE,
-  total DOUBLE,
-  prodwisediscount DOUBLE,
-  noitem INTEGER,
-  saletax DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  total DOUBLE DEFAULT 0,
+  prodwisediscount DOUBLE DEFAULT 0,
+  noitem INTEGER DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
-  SalesPersonNo INTEGER,
+  SalesPersonNo INTEGER DEFAULT 0,
   SeriesName TEXT COLLATE NOCASE,
-  invtype INTEGER,
-  invoicetype INTEGER,
-  cashdiscount DOUBLE,
-  frieght DOUBLE,
-  roundedoff DOUBLE
+  invtype INTEGER DEFAULT 0,
+  invoicetype INTEGER DEFAULT 0,
+  cashdiscount DOUBLE DEFAULT 0,
+  frieght DOUBLE DEFAULT 0,
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [saledetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE,
-  repqty DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0,
+  repqty DOUBLE DEFAULT 0
 );
 CREATE TABLE [transferout] (
   invno TEXT COLLATE NOCASE,
   invdate DATETIME,
   duedate DATETIME,
-  pcode INTEGER,
-  gross DOUBLE,
-  paid DOUBLE,
-  total DOUBLE,
-  prodwisediscount DOUBLE,
-  noitem INTEGER,
-  saletax DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  total DOUBLE DEFAULT 0,
+  prodwisediscount DOUBLE DEFAULT 0,
+  noitem INTEGER DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
-  salespersonno INTEGER,
+  salespersonno INTEGER DEFAULT 0,
   SeriesName TEXT COLLATE NOCASE,
   postinginaccount BIT,
-  invoicetype INTEGER,
-  cashdiscount DOUBLE,
-  frieght DOUBLE,
-  roundedoff DOUBLE
+  invoicetype INTEGER DEFAULT 0,
+  cashdiscount DOUBLE DEFAULT 0,
+  frieght DOUBLE DEFAULT 0,
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [transferoutdetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE,
-  repqty DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0,
+  repqty DOUBLE DEFAULT 0
 );
 CREATE TABLE [purchase] (
   sno TEXT COLLATE NOCASE,
   sdate DATETIME,
   invdate DATETIME,
   duedate DATETIME,
-  pcode INTEGER,
-  invamt DOUBLE,
-  gross DOUBLE,
-  paid DOUBLE,
-  total DOUBLE,
-  noitem INTEGER,
-  saletax DOUBLE,
-  exciseamt DOUBLE,
-  kotamt DOUBLE,
-  proddis DOUBLE,
-  otheradj DOUBLE,
-  cashdiscountamount DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  invamt DOUBLE DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  total DOUBLE DEFAULT 0,
+  noitem INTEGER DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
+  exciseamt DOUBLE DEFAULT 0,
+  kotamt DOUBLE DEFAULT 0,
+  proddis DOUBLE DEFAULT 0,
+  otheradj DOUBLE DEFAULT 0,
+  cashdiscountamount DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
-  InvoiceType INTEGER,
-  frieght DOUBLE,
-  roundedoff DOUBLE
+  InvoiceType INTEGER DEFAULT 0,
+  frieght DOUBLE DEFAULT 0,
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [purchasedetail] (
   sno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  qtybilled DOUBLE,
-  qtyfree DOUBLE,
-  qtyrepl DOUBLE,
-  mrp DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE,
-  netrate DOUBLE
+  qtybilled DOUBLE DEFAULT 0,
+  qtyfree DOUBLE DEFAULT 0,
+  qtyrepl DOUBLE DEFAULT 0,
+  mrp DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0,
+  netrate DOUBLE DEFAULT 0
 );
 CREATE TABLE [transferin] (
   sno TEXT COLLATE NOCASE,
   sdate DATETIME,
   invdate DATETIME,
   duedate DATETIME,
-  pcode INTEGER,
-  invamt DOUBLE,
-  gross DOUBLE,
-  paid DOUBLE,
-  total DOUBLE,
-  noitem INTEGER,
-  saletax DOUBLE,
-  exciseamt DOUBLE,
-  kotamt DOUBLE,
-  proddis DOUBLE,
-  cashdiscountamount DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  invamt DOUBLE DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  total DOUBLE DEFAULT 0,
+  noitem INTEGER DEFAULT 0,
+  saletax DOUBLE DEFAULT 0,
+  exciseamt DOUBLE DEFAULT 0,
+  kotamt DOUBLE DEFAULT 0,
+  proddis DOUBLE DEFAULT 0,
+  cashdiscountamount DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
   postinginaccount BIT,
   postinginreport BIT,
-  invoicetype INTEGER,
-  frieght DOUBLE,
-  roundedoff DOUBLE
+  invoicetype INTEGER DEFAULT 0,
+  frieght DOUBLE DEFAULT 0,
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [transferindetail] (
   sno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  qtybilled DOUBLE,
-  qtyfree DOUBLE,
-  qtyrepl DOUBLE,
-  mrp DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE,
-  netrate DOUBLE
+  qtybilled DOUBLE DEFAULT 0,
+  qtyfree DOUBLE DEFAULT 0,
+  qtyrepl DOUBLE DEFAULT 0,
+  mrp DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0,
+  netrate DOUBLE DEFAULT 0
 );
 CREATE TABLE [credit] (
   creditno TEXT COLLATE NOCASE,
   creditdate DATETIME,
-  pcode INTEGER,
-  gross DOUBLE,
-  paid DOUBLE,
-  amount DOUBLE,
-  lessdiscount DOUBLE,
-  noofitem INTEGER,
-  prodtax DOUBLE,
-  freight DOUBLE,
-  cashdiscountamt DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  amount DOUBLE DEFAULT 0,
+  lessdiscount DOUBLE DEFAULT 0,
+  noofitem INTEGER DEFAULT 0,
+  prodtax DOUBLE DEFAULT 0,
+  freight DOUBLE DEFAULT 0,
+  cashdiscountamt DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
   SeriesName TEXT COLLATE NOCASE,
-  salespersonno INTEGER,
+  salespersonno INTEGER DEFAULT 0,
   postinginaccount BIT,
-  roundedoff DOUBLE
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [creditdetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [debit] (
   creditno TEXT COLLATE NOCASE,
   creditdate DATETIME,
-  pcode INTEGER,
-  gross DOUBLE,
-  paid DOUBLE,
-  amount DOUBLE,
-  lessdiscount DOUBLE,
-  noofitem INTEGER,
-  prodtax DOUBLE,
-  otheradj DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  gross DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
+  amount DOUBLE DEFAULT 0,
+  lessdiscount DOUBLE DEFAULT 0,
+  noofitem INTEGER DEFAULT 0,
+  prodtax DOUBLE DEFAULT 0,
+  otheradj DOUBLE DEFAULT 0,
   remarks TEXT COLLATE NOCASE,
   postinginaccount BIT,
-  roundedoff DOUBLE
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [debitdetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [money] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  SalesPersonNo INTEGER
+  SalesPersonNo INTEGER DEFAULT 0
 );
 CREATE TABLE [moneydetail] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  pcode INTEGER,
-  cramount DOUBLE,
-  dramount DOUBLE,
-  paid DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  dramount DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
   acctype TEXT COLLATE NOCASE
 );
 CREATE TABLE [voucher] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  salespersonno INTEGER
+  salespersonno INTEGER DEFAULT 0
 );
 CREATE TABLE [voucherdetail] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  pcode INTEGER,
-  cramount DOUBLE,
-  dramount DOUBLE,
-  paid DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  dramount DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
   acctype TEXT COLLATE NOCASE
 );
 CREATE TABLE [journal] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  SALESPERSONNO INTEGER
+  SALESPERSONNO INTEGER DEFAULT 0
 );
 CREATE TABLE [journaldetail] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  pcode INTEGER,
-  cramount DOUBLE,
-  dramount DOUBLE,
-  paid DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  dramount DOUBLE DEFAULT 0,
+  paid DOUBLE DEFAULT 0,
   acctype TEXT COLLATE NOCASE
 );
 CREATE TABLE [mjournal] (
@@ -370,23 +372,23 @@ CREATE TABLE [mjournal] (
 CREATE TABLE [mjournaldetail] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  pcode INTEGER,
-  cramount DOUBLE,
-  dramount DOUBLE,
+  pcode INTEGER DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  dramount DOUBLE DEFAULT 0,
   acctype TEXT COLLATE NOCASE
 );
 CREATE TABLE [footerdetail] (
   mno TEXT COLLATE NOCASE,
   mdate DATETIME,
-  pcode INTEGER,
-  cramount DOUBLE,
-  dramount DOUBLE
+  pcode INTEGER DEFAULT 0,
+  cramount DOUBLE DEFAULT 0,
+  dramount DOUBLE DEFAULT 0
 );
 CREATE TABLE [wholesale] (
   invdate DATETIME,
-  cashdiscount DOUBLE,
-  frieght DOUBLE,
-  roundedoff DOUBLE
+  cashdiscount DOUBLE DEFAULT 0,
+  frieght DOUBLE DEFAULT 0,
+  roundedoff DOUBLE DEFAULT 0
 );
 CREATE TABLE [pack] (
   invno TEXT COLLATE NOCASE,
@@ -394,17 +396,17 @@ CREATE TABLE [pack] (
 );
 CREATE TABLE [packdetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE,
-  repqty DOUBLE,
-  convqty DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0,
+  repqty DOUBLE DEFAULT 0,
+  convqty DOUBLE DEFAULT 0
 );
 CREATE TABLE [packreturndetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME
 );
@@ -414,17 +416,17 @@ CREATE TABLE [challan] (
 );
 CREATE TABLE [challandetail] (
   sno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  qtybilled DOUBLE,
-  qtyfree DOUBLE,
-  qtyrepl DOUBLE,
-  convqty DOUBLE,
-  mrp DOUBLE,
-  purchaserate DOUBLE,
-  salerate DOUBLE,
-  netrate DOUBLE
+  qtybilled DOUBLE DEFAULT 0,
+  qtyfree DOUBLE DEFAULT 0,
+  qtyrepl DOUBLE DEFAULT 0,
+  convqty DOUBLE DEFAULT 0,
+  mrp DOUBLE DEFAULT 0,
+  purchaserate DOUBLE DEFAULT 0,
+  salerate DOUBLE DEFAULT 0,
+  netrate DOUBLE DEFAULT 0
 );
 CREATE TABLE [sample] (
   invno TEXT COLLATE NOCASE,
@@ -432,12 +434,12 @@ CREATE TABLE [sample] (
 );
 CREATE TABLE [sampledetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE,
-  repqty DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0,
+  repqty DOUBLE DEFAULT 0
 );
 CREATE TABLE [breakage] (
   invno TEXT COLLATE NOCASE,
@@ -445,11 +447,11 @@ CREATE TABLE [breakage] (
 );
 CREATE TABLE [breakagedetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [surplus] (
   invno TEXT COLLATE NOCASE,
@@ -457,11 +459,11 @@ CREATE TABLE [surplus] (
 );
 CREATE TABLE [surplusdetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [shortage] (
   invno TEXT COLLATE NOCASE,
@@ -469,11 +471,11 @@ CREATE TABLE [shortage] (
 );
 CREATE TABLE [shortagedetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [hold] (
   invno TEXT COLLATE NOCASE,
@@ -481,11 +483,11 @@ CREATE TABLE [hold] (
 );
 CREATE TABLE [holddetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [release] (
   invno TEXT COLLATE NOCASE,
@@ -493,24 +495,24 @@ CREATE TABLE [release] (
 );
 CREATE TABLE [releasedetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [replacein] (
   creditno TEXT COLLATE NOCASE,
   creditdate DATETIME,
-  pcode INTEGER
+  pcode INTEGER DEFAULT 0
 );
 CREATE TABLE [replaceindetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [replaceout] (
@@ -519,46 +521,46 @@ CREATE TABLE [replaceout] (
 );
 CREATE TABLE [replaceoutdetail] (
   invno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  freequantity DOUBLE
+  quantity DOUBLE DEFAULT 0,
+  freequantity DOUBLE DEFAULT 0
 );
 CREATE TABLE [salesreturndetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [toutreturndetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [purreturndetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [tinreturndetail] (
   creditno TEXT COLLATE NOCASE,
-  pno1 INTEGER,
+  pno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
   expdate DATETIME,
-  quantity DOUBLE,
-  quantityfree DOUBLE,
+  quantity DOUBLE DEFAULT 0,
+  quantityfree DOUBLE DEFAULT 0,
   [status] TEXT COLLATE NOCASE
 );
 CREATE TABLE [processing] (
@@ -566,210 +568,210 @@ CREATE TABLE [processing] (
 );
 CREATE TABLE [processingindetail] (
   processingname TEXT COLLATE NOCASE,
-  inpno1 INTEGER,
+  inpno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
-  inpno1qty DOUBLE
+  inpno1qty DOUBLE DEFAULT 0
 );
 CREATE TABLE [processingoutdetail] (
   processingname TEXT COLLATE NOCASE,
-  outpno1 INTEGER,
+  outpno1 INTEGER DEFAULT 0,
   batchno TEXT COLLATE NOCASE,
-  outpno1qty DOUBLE
+  outpno1qty DOUBLE DEFAULT 0
 );
 CREATE TABLE [unit] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [taxsaledetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [StockTransfer] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [dsm] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [rsm] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [asm] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [msr] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [employee] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [state] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [area] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [district] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [taxplan] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [target] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [targetdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [inventory] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [inventorydetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [transit] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [transitdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [readytodispatch] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [readytodispatchdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [partyshare] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [partysharedetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [closing] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [sadj] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [sadjdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [prodcompdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [orderdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [taxpurchasedetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [scheme] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [discount] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [adjustvalue] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [purchaseplan] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [message] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [commtt] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [commttdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [voucherheadadj] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [BillSeries] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [Quotreturndetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [meeting] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [distributionparameter] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [distributionpara] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [mdi_menu] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [reportf6_menu] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [reportf7_menu] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [companyorder] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [companyscheme] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [companyschemedetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [lettermaster] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [letter] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [inventorydetailtransitsale] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [inventorydetailtransittout] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [orderin] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [orderindetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [interestrate] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [godown] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [Quotation] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [QuotationDetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [coupon] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [coupondetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [coupon1] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [coupon1detail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [fyear] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [fyeardetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [lrdispatch] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE TABLE [lrdispatchdetail] (
-  sno INTEGER
+  sno INTEGER DEFAULT 0
 );
 CREATE INDEX [product__product1] ON [product] (pno1);
 CREATE INDEX [party__party1] ON [party] (pcode);
@@ -793,8 +795,7 @@ CREATE INDEX [challan__purchase1] ON [challan] (sno);
 -- pmsCompareOpening.DataFetching_PUR_TIN_CHAL), and the saved queries MSALE, MTRANSFEROUT, MCREDIT,
 -- MDEBIT, MPURCHASE, MTRANSFERIN, MMONEYDETAIL and MVOUCHERDETAIL the account-wise compare
 -- (pmsCompare.11.vb) reads from the previous year's file: each gives its document table's rows, as
--- the party balance of common.5.vb (DataForReturnBalance) reads the same tables. A batch Accept adds
--- to prodstockopening (pmsCompare.8.vb) names no quantityfree: it gets Access's default 0.
+-- the party balance of common.5.vb (DataForReturnBalance) reads the same tables.
 ALTER TABLE [purchase] ADD COLUMN invno TEXT COLLATE NOCASE;
 ALTER TABLE [transferin] ADD COLUMN invno TEXT COLLATE NOCASE;
 CREATE VIEW [MSALE] AS SELECT * FROM [sale];
@@ -805,5 +806,3 @@ CREATE VIEW [MPURCHASE] AS SELECT * FROM [purchase];
 CREATE VIEW [MTRANSFERIN] AS SELECT * FROM [transferin];
 CREATE VIEW [MMONEYDETAIL] AS SELECT * FROM [moneydetail];
 CREATE VIEW [MVOUCHERDETAIL] AS SELECT * FROM [voucherdetail];
-CREATE TRIGGER [prodstockopening__quantityfree0] AFTER INSERT ON [prodstockopening] WHEN NEW.quantityfree IS NULL
-BEGIN UPDATE [prodstockopening] SET quantityfree = 0 WHERE rowid = NEW.rowid; END;
