@@ -139,7 +139,7 @@ Partial Module common
         If acc = 4 Then
             ' Account 4 also carries the opening stock value. For example, quantity 10 plus free 2
             ' at rate 5 adds 60. An empty table sums to DBNull, which Val turns into 0.
-            ClosingStock = ClosingStock + Val(ds.Tables("prodstockopening").Compute("sum((quantity+quantityfree) *purchaserate)", "").ToString)
+            ClosingStock = ClosingStock + Val(SumOf(ds.Tables("prodstockopening"), "(quantity+quantityfree) *purchaserate", "").ToString)
         End If
         ' When the year starts on or after the requested date, no movements count, only the
         ' opening balance.
@@ -177,14 +177,14 @@ Partial Module common
         AverageRate = 0
         If acc = 2 Then
             Amt = 0
-            Amt = Val(ds.Tables("purchase").Compute("sum((total+exciseamt+kotamt)-proddis)", "pcode=2").ToString)
+            Amt = Val(SumOf(ds.Tables("purchase"), "(total+exciseamt+kotamt)-proddis", "pcode=2").ToString)
             TaxRate = Amt
             Amt = 0
-            Amt = Val(ds.Tables("transferin").Compute("sum((total+exciseamt+kotamt)-proddis)", "pcode=2  and postinginaccount = true ").ToString)
+            Amt = Val(SumOf(ds.Tables("transferin"), "(total+exciseamt+kotamt)-proddis", "pcode=2  and postinginaccount = true ").ToString)
             AirCartage = Amt
         ElseIf acc = 6 Then
             Amt = 0
-            Amt = Val(ds.Tables("debit").Compute("sum(amount-lessdiscount)", "pcode=6  and postinginaccount = true ").ToString)
+            Amt = Val(SumOf(ds.Tables("debit"), "amount-lessdiscount", "pcode=6  and postinginaccount = true ").ToString)
             Discount = Amt
             Amt = 0
             Amt = Val(ds.Tables("purchase").Compute("sum(otheradj)", "pcode=6").ToString)
@@ -198,14 +198,14 @@ Partial Module common
 
         ElseIf acc = 7 Then
             Amt = 0
-            Amt = Val(ds.Tables("credit").Compute("sum(amount - lessdiscount)", "pcode=7  and postinginaccount = true ").ToString)
+            Amt = Val(SumOf(ds.Tables("credit"), "amount - lessdiscount", "pcode=7  and postinginaccount = true ").ToString)
             BonusDiscount = Amt
         ElseIf acc = 3 Then
             Amt = 0
-            Amt = Val(ds.Tables("sale").Compute("sum(total-prodwisediscount)", "pcode=3").ToString)
+            Amt = Val(SumOf(ds.Tables("sale"), "total-prodwisediscount", "pcode=3").ToString)
             AverageRate = Amt
             Amt = 0
-            Amt = Val(ds.Tables("transferout").Compute("sum(total-prodwisediscount)", "pcode=3  and postinginaccount = true ").ToString)
+            Amt = Val(SumOf(ds.Tables("transferout"), "total-prodwisediscount", "pcode=3  and postinginaccount = true ").ToString)
             RetailDiscount = Amt
         End If
 
@@ -248,6 +248,15 @@ LocalErr:
         ' Execution continues after the failing statement, so the balance is still built from
         ' whichever figures succeeded.
         Resume Next
+    End Function
+
+    ''' <summary>
+    ''' The sum of an expression over the rows the filter selects. DataTable.Compute sums a single
+    ''' column, so the expression is first given a column of its own, named after it.
+    ''' </summary>
+    Private Function SumOf(ByVal t As DataTable, ByVal expression As String, ByVal filter As String) As Object
+        If Not t.Columns.Contains(expression) Then t.Columns.Add(expression, GetType(Double), expression)
+        Return t.Compute("sum([" & expression & "])", filter)
     End Function
 
 End Module

@@ -52,10 +52,12 @@ Public Class ClosingRunTests
                      Rows("pms3.mdb", "select pno1, batchno, expdate, quantity from prodstockopening order by pno1, batchno"))
         ' The old year ends in 2026: its bills are "..26-n"; the fully paid sale 1 and purchase 1 are
         ' not there; the openings carried from 2024-25 (S25-3, B25-2) go on, unpaid.
-        Assert.Equal({"B25-2|3|0|2000", "B26-2|4|0|1200", "JD26-1|1|100|0", "M26-1|2|0|500", "S25-3|1|1500|0", "S26-2|2|2000|0", "S26-3|1|800|0", "VH26-1|4|300|0"},
+        Assert.Equal({"B25-2|12|0|2000", "B26-2|13|0|1200", "JD26-1|1|100|0", "M26-1|11|0|500", "S25-3|1|1500|0", "S26-2|11|2000|0", "S26-3|1|800|0", "VH26-1|13|300|0"},
                      Rows("pms3.mdb", "select no1, pcode, dramount, cramount from openingbalance order by no1"))
-        Assert.Equal({"1|2400|0", "2|2000|500", "3|0|2000", "4|300|1200", "5|0|0", "6|5000|0", "7|0|0"},
-                     Rows("pms3.mdb", "select pcode, dropening, cropening from party order by pcode"))
+        ' Parties from their bills; the purchase (2) and sale (3) accounts take the year's totals, the
+        ' opening stock account (4) opens at 0.
+        Assert.Equal({"1|2400|0", "2|6428.58|0", "3|0|5178.57", "11|2000|500", "12|0|2000", "13|300|1200", "14|5000|0"},
+                     Rows("pms3.mdb", "select pcode, dropening, cropening from party where dropening <> 0 or cropening <> 0 order by pcode"))
         AssertTransactionTablesEmpty("pms3.mdb")
         Assert.Equal({"1|PMS|1|PMS|1|PMS|0|PMS|"}, Rows("pms3.mdb", "select FiledValue2 from parameter2 where FieldName1 = 'CLOSINGSETTINGLOG'"))
         Assert.Equal("1:PMS:2:PMS:3-\pms3", IO.File.ReadAllText(Path.Combine(DataFolder, "PMS1_CLOSINGLOG.txt")))
@@ -68,19 +70,21 @@ Public Class ClosingRunTests
             IO.File.Copy(Path.Combine(DataFolder, f & ".mdb"), Path.Combine(DataFolder, f & ".accdb"))
         Next
         databaseType = "accdb"
+        ' A counter sale booked to the sale account (3), whose closing sums total less discount.
+        Exec("PMS1.accdb", "insert into sale (invno, invdate, pcode, gross, paid, total, prodwisediscount, invoicetype) values ('4', #01/15/2026#, 3, 560, 560, 500, 20, 1)")
         Using d As New Dialogs()
             Assert.Equal("Financial Year Closing Successed...", RunClosing(True, False).lblProg.Text)
         End Using
         Assert.Equal({"Sample Pharma (26-27)|\PMS3|True"}, Rows("pms.accdb", "select name, datafile, DefaultCompany from master where companyno = 3"))
         Assert.Empty(Rows("pms3.accdb", "select * from openingbalance"))
-        Assert.Equal({"1|4400|0", "2|2500|0", "3|0|7000", "4|0|1900", "5|0|0", "6|5000|0", "7|0|0"},
-                     Rows("pms3.accdb", "select pcode, dropening, cropening from party order by pcode"))
+        Assert.Equal({"1|4400|0", "3|0|480", "11|2500|0", "12|0|7000", "13|0|1900", "14|5000|0"},
+                     Rows("pms3.accdb", "select pcode, dropening, cropening from party where dropening <> 0 or cropening <> 0 order by pcode"))
         AssertTransactionTablesEmpty("pms3.accdb")
         ' Links of pms3 write into the new side files, and pmsm3's links read pms3.
         Exec("pms3.accdb", "insert into temp (dstring) values ('through the link')")
         Assert.Equal({"through the link"}, Rows("pmstmp3.accdb", "select dstring from temp"))
         Assert.Empty(Rows("pmstmp1.accdb", "select dstring from temp where dstring = 'through the link'"))
-        Assert.Equal({"7"}, Rows("pmsm3.accdb", "select count(*) from party"))
+        Assert.Equal({"15"}, Rows("pmsm3.accdb", "select count(*) from party"))
         Assert.Equal(Rows("pms3.accdb", "select count(*) from TaxAcDetails"), Rows("PmsTax3.accdb", "select count(*) from TaxAcDetails"))
     End Sub
 

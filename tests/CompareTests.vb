@@ -20,13 +20,13 @@ Public Class CompareTests
     Private Shared Sub MakeDifferences()
         Exec("PMS2.mdb",
              "UPDATE sale SET paid=1000 WHERE invno='3'",
-             "INSERT INTO party (pcode, pname, address1, address2, city, [state], bstno, accounttype, dropening, cropening) VALUES (8, 'Delta Medicos', 'FC Road', '', 'Pune', 'Maharashtra', '', 1, 0, 0)",
-             "INSERT INTO sale (invno, invdate, duedate, pcode, gross, paid, total, noitem, saletax, invoicetype) VALUES ('4', #03/20/2025#, #04/19/2025#, 8, 700, 0, 625, 1, 75, 2)",
+             "INSERT INTO party (pcode, pname, address1, address2, city, [state], bstno, accounttype, dropening, cropening) VALUES (16, 'Delta Medicos', 'FC Road', '', 'Pune', 'Maharashtra', '', 1, 0, 0)",
+             "INSERT INTO sale (invno, invdate, duedate, pcode, gross, paid, total, noitem, saletax, invoicetype) VALUES ('4', #03/20/2025#, #04/19/2025#, 16, 700, 0, 625, 1, 75, 2)",
              "UPDATE stock SET quantity=25 WHERE batchno='CS301'",
              "INSERT INTO stock (pno1, batchno, expdate, quantity, purchaserate, salerate, instrate, netrate, mrp, traderate) VALUES (2, 'AM202', #05/31/2027#, 15, 40, 50, 0, 40, 60, 0)")
         Exec("PMS1.mdb",
-             "INSERT INTO openingbalance ([type], no1, pcode, [date], dramount, cramount, paid, gross) VALUES ('Distribution', 'S25-9', 2, #01/10/2025#, 400, 0, 0, 400)",
-             "UPDATE party SET dropening=400 WHERE pcode=2",
+             "INSERT INTO openingbalance ([type], no1, pcode, [date], dramount, cramount, paid, gross) VALUES ('Distribution', 'S25-9', 11, #01/10/2025#, 400, 0, 0, 400)",
+             "UPDATE party SET dropening=400 WHERE pcode=11",
              "INSERT INTO prodstockopening (pno1, batchno, expdate, quantity, quantityfree, purchaserate, salerate, instrate, netrate, mrp, traderate) VALUES (3, 'CS302', #08/31/2026#, 10, 0, 55, 75, 0, 55, 90, 0), (1, 'PC103', #08/31/2026#, 5, 0, 15, 20, 0, 15, 25, 0)",
              "INSERT INTO stock (pno1, batchno, expdate, quantity, purchaserate, salerate, instrate, netrate, mrp, traderate) VALUES (3, 'CS302', #08/31/2026#, 10, 55, 75, 0, 55, 90, 0), (1, 'PC103', #08/31/2026#, 3, 15, 20, 0, 15, 25, 0)")
     End Sub
@@ -86,8 +86,8 @@ Public Class CompareTests
         End Using
 
         Assert.Equal({"B25-2|2000", "S25-3|500", "S25-4|700"}, Query("PMS1.mdb", "select no1, iif(dramount>0, dramount, cramount) from openingbalance order by no1").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1)).ToArray())
-        Assert.Equal({"1|500", "2|0", "8|700"}, Query("PMS1.mdb", "select pcode, dropening from party where pcode in (1, 2, 8) order by pcode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1)).ToArray())
-        Assert.Equal("Delta Medicos", Scalar("select pname from party where pcode=8"))
+        Assert.Equal({"1|500", "11|0", "16|700"}, Query("PMS1.mdb", "select pcode, dropening from party where pcode in (1, 11, 16) order by pcode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1)).ToArray())
+        Assert.Equal("Delta Medicos", Scalar("select pname from party where pcode=16"))
         Assert.Equal({"AM202|15|15", "CS301|25|45", "CS302|0|0", "PC103|5|5"},
                      Query("PMS1.mdb", "select o.batchno, o.quantity, s.quantity as sq from prodstockopening o inner join stock s on o.pno1=s.pno1 and o.batchno=s.batchno where o.batchno in ('AM202','CS301','CS302','PC103') order by o.batchno").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1) & "|" & r(2)).ToArray())
         Assert.Single(Directory.GetFiles(Path.Combine(LogFolder, "OrgFileBackup"), "cpv_PMS1_*.mdb"))
@@ -99,17 +99,17 @@ Public Class CompareTests
     Public Sub AccountWiseListsPartiesWhoseBalanceDiffersAndImportsAMissingOne()
         MakeDifferences()
         ' The receipt and the payment behind PMS2's paid bills, so that only the new party differs.
-        Exec("PMS2.mdb", "INSERT INTO moneydetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', #11/20/2024#, 2, 1800, 0, 1800, 'Cr')",
-             "INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', #07/10/2024#, 3, 0, 4000, 4000, 'Dr')")
+        Exec("PMS2.mdb", "INSERT INTO moneydetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', #11/20/2024#, 11, 1800, 0, 1800, 'Cr')",
+             "INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', #07/10/2024#, 12, 0, 4000, 4000, 'Dr')")
         Exec("PMS1.mdb", "DELETE FROM openingbalance")
         Using d As New Dialogs()
             Dim cmp As pmsCompare = OpenCompare()
             Assert.Equal("Account Wise Closing", cmp.lblAccountStyle.Text)
             cmp.btnShow.PerformClick()
-            Assert.Equal({"8|Delta Medicos|700|Dr"}, Cells(cmp.dg1, "Code", "Account Name", "Amount", "DR/CR"))
+            Assert.Equal({"16|Delta Medicos|700|Dr"}, Cells(cmp.dg1, "Code", "Account Name", "Amount", "DR/CR"))
             cmp.btnNext.PerformClick()
         End Using
-        Assert.Equal({"Delta Medicos", 700.0, 0.0}, Query("PMS1.mdb", "select pname, dropening, cropening from party where pcode=8").Rows(0).ItemArray)
+        Assert.Equal({"Delta Medicos", 700.0, 0.0}, Query("PMS1.mdb", "select pname, dropening, cropening from party where pcode=16").Rows(0).ItemArray)
     End Sub
 
     <Fact>

@@ -142,12 +142,11 @@ Public Class VerificationTests
             OpenVerification(d)
             Dim page As aspmsClosingPage5 = pmsClosingPage5
             Dim total As String = Nothing
-            ' Balances on this year's file to date (pcode 2 also takes all purchases, 3 all sales,
-            ' 4 the opening stock value), against the sums of this year's opening bills.
-            Assert.Equal({"Care Chemists|500.00|9428.58|0.00|0.00|500|9428.58",
+            ' Balances on this year's file to date, against the sums of this year's opening bills.
+            Assert.Equal({"Care Chemists|500.00|3000.00|0.00|0.00|500|3000",
                           "City Medical Store|0.00|4400.00|0.00|1500.00|0|2900"}, ShowRecords(d, page.Label10, total).ToArray())
-            Assert.Equal({"Alpha Pharma Distributors|10178.57|-2000.00|2000.00|0.00|8178.57|-2000",
-                          "Beta Healthcare|2200.00|5450.00|0.00|0.00|2200|5450"}, ShowRecords(d, page.Label13, total).ToArray())
+            Assert.Equal({"Alpha Pharma Distributors|5000.00|-2000.00|2000.00|0.00|3000|-2000",
+                          "Beta Healthcare|2200.00|300.00|0.00|0.00|2200|300"}, ShowRecords(d, page.Label13, total).ToArray())
             Assert.Equal("2", total)
 
             hasGrossfield = False
