@@ -2,8 +2,10 @@
 ' SOAP 1.1 server on loopback that answers the three operations the program's proxy
 ' (src/com/telsavia, class pmsWebService) calls - mpSendSMSAll, mpSendMailAdmin1All and
 ' dmUploadXMLFileToWeb - and keeps what it receives in the folder named on its command line.
-' Usage: mono pmsWebServiceStub.exe <folder>   (listens on http://127.0.0.1:18380/, the URL of
-' src/app.config)
+' A plain GET, for any host, gets a short page: started with http_proxy pointing here, the
+' program's internet check (src/pmsMDLBackGroundWorker.vb) finds its addresses answered.
+' Usage: mono pmsWebServiceStub.exe <folder>   (listens on port 18380 for any host; the URL of
+' src/app.config is http://127.0.0.1:18380/)
 Imports System.IO
 Imports System.Net
 Imports System.Text
@@ -11,7 +13,7 @@ Imports System.Xml
 
 Module Program
 
-    Const Prefix As String = "http://127.0.0.1:18380/"
+    Const Prefix As String = "http://+:18380/"
     Const ServiceNamespace As String = "http://tempuri.org/"
     Const SoapNamespace As String = "http://schemas.xmlsoap.org/soap/envelope/"
 
@@ -43,6 +45,12 @@ Module Program
     End Function
 
     Sub Answer(ByVal context As HttpListenerContext)
+        If context.Request.HttpMethod = "GET" Then
+            Dim page() As Byte = Encoding.UTF8.GetBytes("<html><body>pmsWebService stand-in</body></html>")
+            context.Response.ContentType = "text/html; charset=utf-8"
+            context.Response.OutputStream.Write(page, 0, page.Length)
+            Return
+        End If
         Dim request As New XmlDocument()
         request.Load(context.Request.InputStream)
 
