@@ -324,11 +324,15 @@ DD1:
             End If
 
 
-            ' The opening stock table is emptied and refilled from Mytable2 (the stock, as
-            ' recomputed above when it was not taken as correct) one row at a time, with discount
-            ' held to two decimals. Strip and tab quantities are copied only for PMSR.
+            ' When the stock is taken as correct, the opening stock table is emptied and refilled
+            ' from Mytable2 one row at a time, with discount held to two decimals. Strip and tab
+            ' quantities are copied only for PMSR.
+            If Stck <> 2 Then
                 sql1 = "delete * from prodstockopening"
                 G_Con.Execute(sql1)
+            End If
+            If Stck = 2 Then
+            Else
                 Dbopen()
                 Dim cou As Integer
                 Ff = 0
@@ -372,6 +376,7 @@ DD1:
                     I = I + 1
                     Mytable2.MoveNext()
                 Loop
+            End If
 
             If Stck = 2 Then
                 Dbopen()

@@ -165,8 +165,8 @@ Partial Public Class pmsCompare
                 dgStock.Columns(cnt11).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
             SelectGrid(dg1)
+            SelectGrid(dgStock)
         End If
-        SelectGrid(dgStock)
         If dgStock.RowCount = 0 Then
             dgStock.DataSource = Nothing
             dgStock.Rows.Clear()

@@ -437,10 +437,9 @@ Partial Public Class pmsCompare
 
 
                 ' Cells(1) is reset and then marked. "X" (Tag "1") means the row will not be
-                ' applied, "+" means ADD, "<-" means DELETE, and "->" means MODIFY; these three keep
-                ' Tag "0".
+                ' applied, "+" means ADD, "<-" means DELETE, and "->" (Tag "0") means MODIFY. Only
+                ' "X" and "->" set a Tag.
                 dgStock.Rows(iCount).Cells(1).Value = Nothing
-                dgStock.Rows(iCount).Cells(1).Tag = "0"
             If dgStock.Rows(iCount).Cells("Notes").Value.ToString.Contains("<r>") Then
                 dgStock.Rows(iCount).Cells("Notes").Value = dgStock.Rows(iCount).Cells("Notes").Value.ToString.Replace("<r>", "")
                 dgStock.Rows(iCount).Cells("Notes").Style.BackColor = Color.Red
@@ -456,6 +455,7 @@ Partial Public Class pmsCompare
                         dgStock.Rows(iCount).Cells(1).Value = "<-"
                     Else
                         dgStock.Rows(iCount).Cells(1).Value = "->"
+                        dgStock.Rows(iCount).Cells(1).Tag = "0"
                     End If
                 End If
             End If

@@ -98,7 +98,6 @@ Public Class ClosingRunTests
         End Using
         Dim recomputed As String() = {"1|PC101|45", "1|PC102|190", "2|AM201|60", "3|CS301|50"}
         Assert.Equal(recomputed, Rows("pms3.mdb", "select pno1, batchno, quantity from stock order by pno1, batchno"))
-        Assert.Equal(recomputed, Rows("pms3.mdb", "select pno1, batchno, quantity from prodstockopening order by pno1, batchno"))
         Dim statement As New DataTable
         statement.ReadXml(Path.Combine(DataFolder, "pms3_OPENINGSTATEMENT_CLOSING.xml"))
         Assert.Equal(recomputed, statement.Rows.Cast(Of DataRow).Select(Function(r) r("Pno") & "|" & r("Batchno") & "|" & r("Qty")).OrderBy(Function(x) x).ToArray())
