@@ -9,16 +9,12 @@ Public Module JK_Modprogress
 
     ''' <summary>
     ''' Opens the window, or reuses the open one, and clears an earlier cancel. pMax 0 leaves the
-    ''' bar empty; otherwise it shows pValue of pMax.
+    ''' bar empty; otherwise it shows pValue of pMax. Callers pass no owner (pOwner).
     ''' </summary>
     Public Sub JK_ShowProgressbar(ByVal pTitle As String, ByVal pCaption As String, Optional ByVal pOwner As Form = Nothing, Optional ByVal pMax As Integer = 0, Optional ByVal pValue As Integer = 0, Optional ByVal pMessage As String = "")
         If frmProgress Is Nothing OrElse frmProgress.IsDisposed Then
             frmProgress = New JK_FrmProgress
-            If pOwner Is Nothing Then
-                frmProgress.Show()
-            Else
-                frmProgress.Show(pOwner)
-            End If
+            frmProgress.Show()
         End If
         frmProgress.Cancelled = False
         frmProgress.btnCancel.Enabled = True

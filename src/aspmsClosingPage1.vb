@@ -120,22 +120,22 @@ Public Class aspmsClosingPage1
             Dim oCon As New OleDbConnection(G_Con.ConnectionString)
             oCon.Open()
             If chk1.Checked Then
-                ExecuteOnCurrentFile(oCon, "update prodstockopening set quantity = quantity + quantityfree, quantityfree = ? where quantityfree <> ?", 0, 0)
+                ExecuteOnCurrentFile(oCon, "update prodstockopening set quantity = quantity + quantityfree, quantityfree = 0 where quantityfree <> 0")
             End If
             If chk3.Checked Then
-                ExecuteOnCurrentFile(oCon, "update stock set quantity = ? where quantity < ?", 0, 0)
+                ExecuteOnCurrentFile(oCon, "update stock set quantity = 0 where quantity < 0")
             End If
             If chk4.Checked Then
-                ExecuteOnCurrentFile(oCon, "update stock set quantity = ?", 0)
+                ExecuteOnCurrentFile(oCon, "update stock set quantity = 0")
             End If
             ' Batches are deleted after 3 and 4, so a quantity they set to 0 goes too.
             If chk2.Checked Then
                 If chk2A.Checked Then
                     ' A batch of quantity 0 stays when it is its product's last one: every other
                     ' batch of the product is 0 too and has a lower batch number.
-                    ExecuteOnCurrentFile(oCon, "delete from stock where quantity = ? and exists (select t.pno1 from stock as t where t.pno1 = stock.pno1 and (t.quantity <> ? or t.batchno > stock.batchno))", 0, 0)
+                    ExecuteOnCurrentFile(oCon, "delete from stock where quantity = 0 and exists (select t.pno1 from stock as t where t.pno1 = stock.pno1 and (t.quantity <> 0 or t.batchno > stock.batchno))")
                 Else
-                    ExecuteOnCurrentFile(oCon, "delete from stock where quantity = ?", 0)
+                    ExecuteOnCurrentFile(oCon, "delete from stock where quantity = 0")
                 End If
             End If
             If chk5.Checked Then
@@ -145,8 +145,8 @@ Public Class aspmsClosingPage1
 
             ' MDIParent1 and page 5 read this row: FieldValue1 = 1 says the cleaning ran,
             ' FiledValue2 = 1 that the free quantity is in the opening quantity.
-            ExecuteOnCurrentFile(oCon, "delete from parameter2 where FieldName1 = ?", "CLOSINGMAINTANANCE")
-            ExecuteOnCurrentFile(oCon, "insert into parameter2 (FieldName1, FieldValue1, FiledValue2) values (?, ?, ?)", "CLOSINGMAINTANANCE", 1, IIf(chk1.Checked, 1, 0))
+            ExecuteOnCurrentFile(oCon, "delete from parameter2 where FieldName1 = 'CLOSINGMAINTANANCE'")
+            ExecuteOnCurrentFile(oCon, "insert into parameter2 (FieldName1, FieldValue1, FiledValue2) values ('CLOSINGMAINTANANCE', 1, ?)", IIf(chk1.Checked, 1, 0))
             oCon.Close()
             lblProg.Text = ""
         End If

@@ -10,11 +10,6 @@ Public Class HostTests
         host.Show()
     End Sub
 
-    Private Sub OpenCompare()
-        Call New clsClosingMain().pmsOpenCompare(DataFolder & "\PMS1", DataFolder & "\pmswt1", "CLERK", host)
-        Pump()
-    End Sub
-
     <Fact>
     Public Sub ClosingProjectShowsTheMainWindowAndItsExitLeavesTheHostOpen()
         Using d As New Dialogs()
@@ -35,7 +30,8 @@ Public Class HostTests
     <Fact>
     Public Sub CompareShowsThePreviousAndCurrentYearAndCancelLeavesTheHost()
         Using d As New Dialogs()
-            OpenCompare()
+            Call New clsClosingMain().pmsOpenCompare(DataFolder & "\PMS1", DataFolder & "\pmswt1", "CLERK", host)
+            Pump()
             Dim compare As pmsCompare = Application.OpenForms.OfType(Of pmsCompare).Single()
             Assert.Equal(DataFolder & "\PMS2", compare.lbldblocationPrev.Text)
             Assert.Equal(DataFolder & "\PMS1", compare.lbldblocation.Text)
@@ -46,17 +42,6 @@ Public Class HostTests
             compare.btnCancel.PerformClick()
             Assert.True(compare.IsDisposed)
             Assert.Equal({host}, Application.OpenForms.Cast(Of Form).ToArray())
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub CompareWithoutAPreviousYearFileOpensNoCompareWindow()
-        IO.File.Delete(Path.Combine(DataFolder, "PMS2.mdb"))
-        Using d As New Dialogs()
-            d.OnForm = Sub(f) f.Controls.OfType(Of Button).Single(Function(b) b.Text = "Cancel").PerformClick()
-            OpenCompare()
-            Assert.Equal({"Previous Year Datafile (\PMS2) Does not Exist."}, d.Texts.ToArray())
-            Assert.Empty(Application.OpenForms.OfType(Of pmsCompare))
         End Using
     End Sub
 

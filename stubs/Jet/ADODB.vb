@@ -226,13 +226,6 @@ Namespace Global.ADODB
             End Get
         End Property
 
-        Public ReadOnly Property BOF As Boolean
-            Get
-                Load()
-                Return pos < 0 OrElse rows.Count = 0
-            End Get
-        End Property
-
         ''' <summary>DAO's NoMatch, reached late-bound: True when the last Seek found nothing.</summary>
         Public ReadOnly Property NoMatch As Boolean
             Get
@@ -417,14 +410,6 @@ Namespace Global.ADODB
             Flush()
             pos += 1
             SkipDeleted(1)
-        End Sub
-
-        Public Sub MovePrevious()
-            Load()
-            If pos < 0 Then Throw JetDb.JetError("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
-            Flush()
-            pos -= 1
-            SkipDeleted(-1)
         End Sub
 
         Public Sub MoveLast()

@@ -104,10 +104,6 @@ Namespace Global.System.Data.OleDb
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal cmdText As String)
-            CommandText = cmdText
-        End Sub
-
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
             CommandText = cmdText
             Me.Connection = connection
@@ -126,49 +122,18 @@ Namespace Global.System.Data.OleDb
             Return New OleDbDataReader(Engine().Load(CommandText, Parameters.Values))
         End Function
 
-        Public Function ExecuteScalar() As Object
-            Dim r As JetResult = Engine().Load(CommandText, Parameters.Values)
-            If r.Rows.Count = 0 OrElse r.Names.Count = 0 Then Return Nothing
-            Return r.Rows(0)(0)
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
-    ''' <summary>A reader over rows already read to the end.</summary>
+    ''' <summary>A reader over rows already read to the end (pmsReturnDR returns one).</summary>
     Public Class OleDbDataReader
         Implements IDisposable
         Private ReadOnly res As JetResult
-        Private pos As Integer = -1
 
         Friend Sub New(ByVal res As JetResult)
             Me.res = res
         End Sub
-
-        Public Function Read() As Boolean
-            pos += 1
-            Return pos < res.Rows.Count
-        End Function
-
-        Public ReadOnly Property FieldCount As Integer
-            Get
-                Return res.Names.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Object) As Object
-            Get
-                If TypeOf index Is String Then
-                    Return GetValue(res.Names.FindIndex(Function(n) n.Equals(CStr(index), StringComparison.OrdinalIgnoreCase)))
-                End If
-                Return GetValue(CInt(index))
-            End Get
-        End Property
-
-        Public Function GetValue(ByVal i As Integer) As Object
-            Return res.Rows(pos)(i)
-        End Function
 
         Public Sub Close()
         End Sub
@@ -192,7 +157,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnectionString As String)
-            SelectCommand = New OleDbCommand(selectCommandText)
+            SelectCommand = New OleDbCommand With {.CommandText = selectCommandText}
             connectionString = selectConnectionString
         End Sub
 
