@@ -34,6 +34,8 @@ Module GlobalErrorHandler
         End If
     End Sub
 
+    <ThreadStatic> Private inLogWrite As Boolean
+
     Public Sub LogException(sender As Object, e As System.Runtime.ExceptionServices.FirstChanceExceptionEventArgs)
         Dim baseDir As String = AppDomain.CurrentDomain.BaseDirectory
         Dim logPath As String = Path.Combine(baseDir, "ErrorLog.txt")
@@ -106,12 +108,17 @@ Module GlobalErrorHandler
                 ' Suppress errors in message display
             End Try
 
-            Try
-                ' Log the exception to ErrorLog.txt
-                System.IO.File.AppendAllText(logPath, logMessage)
-            Catch
-                ' Suppress errors in logging
-            End Try
+            If Not inLogWrite Then
+                inLogWrite = True
+                Try
+                    ' Log the exception to ErrorLog.txt
+                    System.IO.File.AppendAllText(logPath, logMessage)
+                Catch
+                    ' Suppress errors in logging
+                Finally
+                    inLogWrite = False
+                End Try
+            End If
         End If
     End Sub
 
@@ -143,7 +150,11 @@ Module GlobalErrorHandler
 
         Catch ex As Exception
             ' Log any issues with writing the log file to PMSWNET.txt
-            System.IO.File.AppendAllText(logPath, $"[ERROR WHILE LOGGING PMSWNET] {DateTime.Now}: {ex.Message}: {functionName}: {formName}: {exceptionMessage}" & Environment.NewLine)
+            Try
+                System.IO.File.AppendAllText(logPath, $"[ERROR WHILE LOGGING PMSWNET] {DateTime.Now}: {ex.Message}: {functionName}: {formName}: {exceptionMessage}" & Environment.NewLine)
+            Catch
+                ' Suppress errors in logging
+            End Try
         End Try
 
         ' Also log the message to ErrorLog.txt
