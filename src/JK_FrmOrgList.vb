@@ -30,12 +30,13 @@ Public Class JK_FrmOrgList
 
     Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         On Error Resume Next
-        ' If there is no current row, the error is skipped. The login form still opens, with file
-        ' set to only the folder and a backslash.
+        ' If there is no current row, or the datafile cell is empty, the login form is not
+        ' opened.
         Dim x As Object
         ' Cells(2) is the datafile column, by its position in the designer's column list.
         ' Reordering the columns changes what gets opened.
         x = DataGridView1.CurrentRow.Cells(2).Value
+        If x Is Nothing OrElse IsDBNull(x) OrElse CStr(x) = "" Then Exit Sub
         file = WArea & "\" + x
         ' For example, "pms01.mdb" becomes "PMS01.MDB" after UCase, then "pmswt01.MDB" after
         ' Replace.
@@ -176,6 +177,7 @@ Err_Rtn:
         On Error Resume Next
         Dim x As Object
         x = DataGridView1.CurrentRow.Cells(2).Value
+        If x Is Nothing OrElse IsDBNull(x) OrElse CStr(x) = "" Then Exit Sub
         file = WArea & "\" + x
         File2 = WArea & "\" & Replace(UCase(x), "PMS", "pmswt")
         LoginForm1JK = New LoginForm1
@@ -195,6 +197,7 @@ Err_Rtn:
             ' This is the same open logic as Command2_Click and the double-click handler. All
             ' three copies must change together.
             x = DataGridView1.CurrentRow.Cells(2).Value
+            If x Is Nothing OrElse IsDBNull(x) OrElse CStr(x) = "" Then Exit Sub
             file = WArea & "\" + x
             File2 = WArea & "\" & Replace(UCase(x), "PMS", "pmswt")
             LoginForm1JK = New LoginForm1
@@ -209,10 +212,12 @@ Err_Rtn:
         Dim pas As Object
         Dim WFile As String = ""
 
-        ' Every call resets WArea to the program folder, replacing any FilePath read from
-        ' LocalInfo before it.
+        ' The connection string is built with WArea set to the program folder; the earlier
+        ' value, such as a FilePath read from LocalInfo, is restored afterwards.
+        Dim SavedWArea As String = WArea
         WArea = My.Application.Info.DirectoryPath
         pas = mpReturnDynamicConstr("pms", databaseType)
+        WArea = SavedWArea
 
         JKCon.ConnectionString = pas
         JKCon.Open()
