@@ -11,7 +11,7 @@ Imports Microsoft.VisualBasic
 Module K_Mod_OPT_GROUP_FUNCTION
 
     Public Function K_Login_Operator_Accept(ByRef K_frm_log As LoginForm1, ByVal MDIParent1 As MDIParent1, ByRef K_Uname As String, ByRef K_Pwd As String) As String
-        On Error Resume Next
+        On Error GoTo 0
         '-------------------
         Dim K_STRSQL
         Dim K_RSTUSER As System.Data.DataTable
@@ -136,7 +136,7 @@ Module K_Mod_OPT_GROUP_FUNCTION
 
     Public Function WriteUserlog(ByVal StrRectype As String, ByVal StrRecno As String, Optional ByVal Action As String = "", Optional ByVal EffectedPage As String = "", Optional ByVal Details As String = "")
 
-        On Error Resume Next
+        On Error GoTo 0
         '-----------------
         Dim OdoRStFrom As Object
         Dim SQLStr As String = ""
@@ -153,7 +153,7 @@ Module K_Mod_OPT_GROUP_FUNCTION
     End Function
 
     Public Sub pmsRunQuery(ByVal asQuery As String)
-        On Error Resume Next
+        On Error GoTo 0
         '------------------
         Dim pmsExecuteNonQueryCmd = New Object
         Dim pmsCon As New OleDbConnection
@@ -169,7 +169,7 @@ Module K_Mod_OPT_GROUP_FUNCTION
 
     Public Function jkRunQuery(ByVal asQuery As String)
 
-        On Error Resume Next
+        On Error GoTo 0
 
         Dim pmsExecuteNonQueryCmd = New Object
         Dim pmsCon As New OleDbConnection
@@ -206,7 +206,7 @@ Module K_Mod_OPT_GROUP_FUNCTION
 
 
     Public Function pmsReturnDataTable(ByVal asQuery As String) As DataTable
-        On Error Resume Next
+        On Error GoTo 0
         '------------------
         Dim pmsDT As New DataTable
         Dim pmsDA As Object
