@@ -1,4 +1,5 @@
 Partial Public Class LoginForm1
+    Private LoginAccepted As Boolean
 
 
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
@@ -6,6 +7,10 @@ Partial Public Class LoginForm1
         On Error Resume Next
         Dim X As String
         X = K_Login_Operator_Accept(Me, MDIParent1JK, UsernameTextBox.Text, PasswordTextBox.Text)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description)
+            Exit Sub
+        End If
 
         Select Case UCase(X)
 
@@ -26,6 +31,7 @@ Partial Public Class LoginForm1
                 MDIParent1JK.Show()
 
                 JK_FrmOrgListJK.Close()
+                LoginAccepted = True
                 Me.Close()
                 Exit Sub
         End Select
@@ -47,7 +53,7 @@ Partial Public Class LoginForm1
     End Sub
     Private Sub LoginForm1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
-        If e.CloseReason = CloseReason.UserClosing Then Application.Exit()
+        If e.CloseReason = CloseReason.UserClosing AndAlso Not LoginAccepted Then Application.Exit()
 
     End Sub
     Private Sub LoginForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -178,7 +184,7 @@ Partial Public Class LoginForm1
             RstJackByGa.Close()
 
 
-            RstJackByGa.Open("select password  from Operator where Savepassword =-1 and UserName = '" & Replace(UsernameTextBox.Text, "'", "''") & "'", G_Con, ADODB.CursorTypeEnum.adOpenStatic)
+            RstJackByGa.Open("select [Operator].[password] from [Operator] inner join [config] on val([Operator].[sno]) = val([config].[user]) where [Operator].[Savepassword] =-1 and [Operator].[UserName] = '" & Replace(UsernameTextBox.Text, "'", "''") & "' and [config].[sysName]='" & Replace(My.Computer.Name, "'", "''") & "'", G_Con, ADODB.CursorTypeEnum.adOpenStatic)
             If RstJackByGa.RecordCount > 0 Then
                 PasswordTextBox.Text = RstJackByGa.Fields(0).Value
                 CheckBox1.Checked = True

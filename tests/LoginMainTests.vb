@@ -58,12 +58,14 @@ Public Class LoginMainTests
     End Sub
 
     <Fact>
-    Public Sub LoginOnAnotherMachineFillsNoUserAndAddsItsConfigRow()
+    Public Sub LoginOnAnotherMachineFillsNoUserNorSavedPasswordAndAddsItsConfigRow()
         Exec("PMS1.mdb", "delete from config")
         Using d As New Dialogs()
             Dim login As LoginForm1 = OpenLogin()
             Assert.Equal("", login.UsernameTextBox.Text)
             login.UsernameTextBox.Text = "ADMIN"
+            Assert.Equal("", login.PasswordTextBox.Text)
+            login.PasswordTextBox.Text = "SECRET"
             login.CheckBox2.Checked = False
             login.OK.PerformClick()
             Pump()
