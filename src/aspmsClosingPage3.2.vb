@@ -15,6 +15,7 @@ Partial Public Class aspmsClosingPage3
         Else
             chkCurrentstock.Checked = True
         End If
+        rdorecordclose.Close()
 
         Dim rdorecorlastpartyclose As New Recordset
         If asProjectType = "PMSW" Then
@@ -71,9 +72,9 @@ Partial Public Class aspmsClosingPage3
         ' Errors are ignored, so a failed log write still closes the page.
         On Error Resume Next
         dmFileContent += vbNewLine + "------------------------------------------------------------------------Close"
-        ' Passing False replaces any file of the same name. The stamp has no minutes and a 12-hour
-        ' hour, so closes at 2:10:15 and 2:40:15 on the same day share one name.
-        My.Computer.FileSystem.WriteAllText(pmsFileName & Newmdb & "_CLOSINGLOG_" & Format(Now, "ddMMyyyyhhss") & ".txt", dmFileContent, False)
+        ' Passing False replaces any file of the same name. The stamp carries minutes and a 24-hour
+        ' hour, so only closes within the same second share one name.
+        My.Computer.FileSystem.WriteAllText(pmsFileName & Newmdb & "_CLOSINGLOG_" & Format(Now, "ddMMyyyyHHmmss") & ".txt", dmFileContent, False)
         Me.Close()
     End Sub
 

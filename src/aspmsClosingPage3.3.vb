@@ -1537,9 +1537,9 @@ Dok1:
 
         My.Computer.FileSystem.WriteAllText(getoldMdbTemp + "_CLOSINGLOG.txt", ClosingFlag, False)
 
-        ' The name uses a relative path, stamped with the day and the 12-hour hour. Append is
+        ' The name uses a relative path, stamped with the day and the 24-hour hour. Append is
         ' False, so a later run with the same stamp replaces the file.
-        My.Computer.FileSystem.WriteAllText("_CLOSINGLOG_" & Format(Now(), "ddMMyyyyhh") & ".txt", dmFileContent, False)
+        My.Computer.FileSystem.WriteAllText("_CLOSINGLOG_" & Format(Now(), "ddMMyyyyHH") & ".txt", dmFileContent, False)
 
         ' Four flags in checkbox order: current stock, party, supplier, account wise. Example: all
         ' but account wise gives "1|PMS|1|PMS|1|PMS|0|PMS|".

@@ -804,9 +804,9 @@ L0:
         ' afterwards.
         My.Computer.FileSystem.WriteAllText(getOldMdbTemp & "_CLOSINGLOG.txt", ClosingFlag, False)
         My.Computer.FileSystem.DeleteFile(getOldMdbTemp & "_CLOSINGLOG.txt")
-        ' The log goes to the current directory. Its name uses a 12-hour "hh", so runs at 9 am and
-        ' 9 pm on the same day write the same file.
-        My.Computer.FileSystem.WriteAllText("_CLOSINGLOG_" & Format(Now, "ddMMyyyyhh") & ".txt", dmFileContent, False)
+        ' The log goes to the current directory. Its name uses a 24-hour "HH", so it is the file
+        ' page 3 wrote in the same hour.
+        My.Computer.FileSystem.WriteAllText("_CLOSINGLOG_" & Format(Now, "ddMMyyyyHH") & ".txt", dmFileContent, False)
 
         ' The form is hidden, not closed, while the next screen is shown (the thank-you page not
         ' modally: under Mono a modal loop takes its Application.Exit for itself).
