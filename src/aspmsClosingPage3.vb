@@ -121,7 +121,7 @@ Partial Public Class aspmsClosingPage3
 
         ' A true closing flag means this year was closed before, so the page warns of a reclosing.
         ' A null flag leaves both labels as designed.
-        If Not IsDBNull(Mytable1000.Fields("closing").Value) Then
+        If Not Mytable1000.EOF AndAlso Not IsDBNull(Mytable1000.Fields("closing").Value) Then
             If Mytable1000.Fields("closing").Value = True Then
                 Label27.Visible = True
                 lblNewbranch.Visible = True
