@@ -15,14 +15,18 @@ Partial Module common
         rjstr = "select top 1 * from " & tbl & ""
         Dim rs = New ADODB.Recordset
         Dim tmp As Boolean = False
-        rs.Open(rjstr, G_con, CursorTypeEnum.adOpenStatic)
-        ' Fields lists the columns even when the table holds no rows.
-        For i As Integer = 0 To rs.Fields.Count - 1
-            If rs.Fields(i).Name.ToUpper = fld.ToUpper Then
-                tmp = True
-                Exit For
-            End If
-        Next
+        Try
+            rs.Open(rjstr, G_con, CursorTypeEnum.adOpenStatic)
+            ' Fields lists the columns even when the table holds no rows.
+            For i As Integer = 0 To rs.Fields.Count - 1
+                If rs.Fields(i).Name.ToUpper = fld.ToUpper Then
+                    tmp = True
+                    Exit For
+                End If
+            Next
+        Finally
+            If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
+        End Try
         Return tmp
 
     End Function
