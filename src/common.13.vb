@@ -109,6 +109,7 @@ Partial Module common
         If temprs.RecordCount > 0 Then
             temprs.MoveFirst()
         Else
+            temprs.Close()
             Exit Sub
         End If
         Do While Not temprs.EOF
@@ -277,8 +278,6 @@ Partial Module common
                 ' For example, billed 10, free 2, replacement 0 and convqty 3 add 9 to i5.
                 If RsSaleReturn.Fields("convqty").Value > 0 Then
                     Tbal = Tbal + RsSaleReturn.Fields("qtybilled").Value - (RsSaleReturn.Fields("convqty").Value - RsSaleReturn.Fields("qtyfree").Value - RsSaleReturn.Fields("qtyrepl").Value)
-                    Tbal2 = Tbal2 + RsSaleReturn.Fields("qtyfree").Value - (RsSaleReturn.Fields("convqty").Value - RsSaleReturn.Fields("qtybilled").Value - RsSaleReturn.Fields("qtyrepl").Value)
-                    tbal12 = tbal12 + RsSaleReturn.Fields("qtyrepl").Value - (RsSaleReturn.Fields("convqty").Value - RsSaleReturn.Fields("qtybilled").Value - RsSaleReturn.Fields("qtyfree").Value)
                     i5 = CType(Format(i5, "######0.00"), Double) + (RsSaleReturn.Fields("qtybilled").Value + RsSaleReturn.Fields("qtyfree").Value + RsSaleReturn.Fields("qtyrepl").Value - RsSaleReturn.Fields("convqty").Value)
                 Else
                     i5 = CType(Format(i5, "######0.00"), Double) + RsSaleReturn.Fields("qtybilled").Value + RsSaleReturn.Fields("qtyfree").Value + RsSaleReturn.Fields("qtyrepl").Value
@@ -383,14 +382,14 @@ Partial Module common
             Do While Not RsTPurReturn.EOF
                 StockOut = StockOut + RsTPurReturn.Fields("quantity").Value
                 TBalStockOutFree = TBalStockOutFree + RsTPurReturn.Fields("quantityfree").Value
-                i5 = CType(Format(i5, "######0.00"), Double) - RsTPurReturn.Fields("quantity").Value + RsTPurReturn.Fields("quantityfree").Value
+                i5 = CType(Format(i5, "######0.00"), Double) - RsTPurReturn.Fields("quantity").Value - RsTPurReturn.Fields("quantityfree").Value
                 RsTPurReturn.MoveNext()
             Loop
             If RsTinReturn.RecordCount > 0 Then RsTinReturn.MoveFirst()
             Do While Not RsTinReturn.EOF
                 StockOut = StockOut + RsTinReturn.Fields("quantity").Value
                 TBalStockOutFree = TBalStockOutFree + RsTinReturn.Fields("quantityfree").Value
-                i5 = CType(Format(i5, "######0.00"), Double) - RsTinReturn.Fields("quantity").Value + RsTinReturn.Fields("quantityfree").Value
+                i5 = CType(Format(i5, "######0.00"), Double) - RsTinReturn.Fields("quantity").Value - RsTinReturn.Fields("quantityfree").Value
                 RsTinReturn.MoveNext()
             Loop
 
@@ -433,6 +432,7 @@ Partial Module common
 
             temprs.MoveNext()
         Loop
+        temprs.Close()
         Dim rscheck As New ADODB.Recordset
 
         Dim Dtstocks As New DataTable
@@ -449,6 +449,7 @@ Partial Module common
         ' The OleDbDataAdapter Fill overload used here takes an ADO recordset and copies its rows
         ' into Dtstocks.
         da.Fill(Dtstocks, rscheck)
+        rscheck.Close()
 
         ' When the stock list is empty, no file is written, and any earlier export file stays in
         ' place.
