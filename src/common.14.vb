@@ -243,8 +243,8 @@ Partial Module common
         recCnt = rs.RecordCount
         If recCnt > 0 Then
             Do While rs.EOF = False
-                ' Rows with an empty batch number are skipped and never added to Stock.
-                If rs.Fields("Batchno").Value <> "" Then
+                ' Rows with an empty or null batch number are skipped and never added to Stock.
+                If Not IsDBNull(rs.Fields("Batchno").Value) AndAlso rs.Fields("Batchno").Value <> "" Then
                     Dim str1 As String
                     Dim str2 As String
                     If rs.Fields("Pno1").Value <> "" Then
@@ -257,11 +257,11 @@ Partial Module common
                     Else
                         str2 = ""
                     End If
-                    ' The key is the product number followed directly by the batch number, and it
+                    ' The key is the product number, a separator and then the batch number, and it
                     ' is compared only with the key of the previous row. Because the result is
                     ' sorted on both fields, this handles each pair once. The first row seen for
                     ' the pair is the one used.
-                    tstrkold = str1 & str2
+                    tstrkold = str1 & vbNullChar & str2
                     If tstrkold <> strk Then
                         ' This is a second existence check against Stock before inserting. The
                         ' product number is compared as a number through Val, and the batch number
@@ -303,12 +303,13 @@ Partial Module common
                     End If
                     ' strk is updated for every row with a batch number, whether or not a row was
                     ' inserted. Later rows for the same pair are skipped either way.
-                    strk = str1 & str2
+                    strk = str1 & vbNullChar & str2
                 End If
                 rs.MoveNext()
             Loop
         End If
         rs.Close()
+        conn.Close()
     End Sub
 
 End Module
