@@ -30,7 +30,7 @@ Partial Module common
         On Error GoTo checErr
 
         If Not System.IO.File.Exists(Kdestination & "." & databaseType) Then
-            If System.IO.File.Exists(Kdestination & "." & databaseType) Then
+            If Not System.IO.File.Exists(Kdestination & "." & databaseType) Then
                 FieldMatchLessK = True
                 Exit Function
             End If
@@ -132,12 +132,25 @@ checErr:
                 adoCn2.Close()
                 Exit Function
             Case 3112
+                CloseAdo(rstab)
+                CloseAdo(adoCn1)
+                CloseAdo(adoCn2)
                 Exit Function
             Case Else
+                CloseAdo(rstab)
+                CloseAdo(adoCn1)
+                CloseAdo(adoCn2)
                 Exit Function
         End Select
+        CloseAdo(rstab)
+        CloseAdo(adoCn1)
+        CloseAdo(adoCn2)
         Exit Function
     End Function
+
+    Private Sub CloseAdo(ByVal o As Object)
+        If o IsNot Nothing AndAlso (o.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then o.Close()
+    End Sub
     ''' <summary>
     ''' Dect 1 decrypts D_pwdNW in place and 2 encrypts it; any other value toggles D_pwd. Errors
     ''' are ignored and the return value is never set.
@@ -198,5 +211,6 @@ checErr:
         p = [file]
         Dim cl As New System.IO.FileInfo(p & "." & databaseType)
         alTot = alTot + cl.Length
+        asGetLength = alTot.ToString
     End Function
 End Module
