@@ -196,6 +196,7 @@ Partial Module common
             Dim jkyt As Byte = 0
             Dim dd() As String = Directory.GetFiles(My.Application.Info.DirectoryPath & "\")
             Dim backupx As String
+            Dim picked As Boolean = False
             If BrowseLocation <> "" Then
                 backupx = BrowseLocation
             Else
@@ -248,6 +249,7 @@ Partial Module common
                 If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     ' The chosen folder is used as it is, with no timestamped subfolder added.
                     backupx = FolderBrowserDialog1.SelectedPath
+                    picked = True
                 Else
                     CreateFullBackupAuto = "003"
                     Exit Function
@@ -260,11 +262,12 @@ Partial Module common
                 Dim diar1() As IO.FileSystemInfo = di.GetFileSystemInfos("*.*")
                 Dim dd1() As IO.DirectoryInfo = dye.GetDirectories
                 Dim diar11() As IO.FileSystemInfo = dye.GetFileSystemInfos("*.*")
-                ' The existing folder counts as a finished backup when its entry count reaches the
+                ' Unless it was picked in the folder dialog, the existing folder counts as a
+                ' finished backup when its entry count reaches the
                 ' app folder's entry count minus its subdirectories. For example, 40 entries
                 ' against 45 entries with 5 directories gives 40 >= 40, so "002" is returned and
                 ' nothing is copied.
-                If diar1.Length >= (diar11.Length - dd1.Length) Then
+                If diar1.Length >= (diar11.Length - dd1.Length) And Not picked Then
                     lblBackLocation.Text = backupx
                     dmFileContent = dmFileContent & vbNewLine & "---------------------------<Full BackUp>--------------------------------" & vbNewLine & lblBackLocation.Text & vbNewLine & "------------------------------------------------------------------------"
                     lbxStatus.Text = "Backup Found! No Need To Take Again."
@@ -275,10 +278,8 @@ Partial Module common
                     dmFileContent = dmFileContent & vbNewLine & "---------------------------<Full BackUp>--------------------------------" & vbNewLine & copylocation & vbNewLine & "------------------------------------------------------------------------"
                 End If
             Else
-                ' When backupx does not exist, the dated folder under the app folder is created
-                ' and used instead of backupx.
-                System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\P" & Format(Now, "ddMMyy"))
-                backupx = My.Application.Info.DirectoryPath & "\P" & Format(Now, "ddMMyy")
+                ' When backupx does not exist, it is created.
+                System.IO.Directory.CreateDirectory(backupx)
                 copylocation = backupx
                 dmFileContent = dmFileContent & vbNewLine & "---------------------------<Full BackUp>--------------------------------" & vbNewLine & copylocation & vbNewLine & "------------------------------------------------------------------------"
             End If
