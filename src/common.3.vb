@@ -19,8 +19,8 @@ Partial Module common
     ''' are written back to the tables.
     ''' </summary>
     Public Sub Dbopen()
-        ' Errors are ignored from here to the end, so a table that fails to open leaves its
-        ' recordset closed while the rest still open.
+        ' Apart from a failed connection, errors are ignored from here to the end, so a table
+        ' that fails to open leaves its recordset closed while the rest still open.
         On Error Resume Next
         ADOStrcnn = mpReturnDynamicConstr(file, databaseType)
         ' State 1 means the connection is open. It is closed before a new connection replaces it,
@@ -28,6 +28,10 @@ Partial Module common
         If G_Con.State = 1 Then G_Con.Close()
         G_Con = New ADODB.Connection
         G_Con.Open(ADOStrcnn)
+        If G_Con.State <> 1 Then
+            MsgBox(Err.Description)
+            Exit Sub
+        End If
         Mytable.Open("purchase", G_Con, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         Mytable1.Open("purchasedetail", G_Con, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         Mytable2.Open("stock", G_Con, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
@@ -209,6 +213,7 @@ ERR:
         ' Errors are skipped, so a failed MoveFirst on an empty recordset does not stop the call.
         ' EOF is already true in that case.
         rsD2.MoveFirst()
+        On Error GoTo 0
 
         Dim YClqty As Double, YClfr As Double, YClDs As Double, YClDsA As Double, YClPER As Double, YClQF As Double, YClQF1 As Double, YClQF2 As Double
 
