@@ -58,6 +58,7 @@ Partial Module common
         ' For an unknown party, the function exits before assigning a result, so the caller gets
         ' Nothing.
         If rs1.RecordCount <= 0 Then
+            CloseBalanceRecordsets(rs, rs1)
             Exit Function
         End If
         ptyp = rs1.Fields("accounttype").Value
@@ -89,6 +90,7 @@ Partial Module common
         If tdt >= cdtt Then
             balan = obr
             ReturnBalance_Closing = opstr
+            CloseBalanceRecordsets(rs, rs1, rs2)
             Exit Function
         End If
 
@@ -199,14 +201,14 @@ Partial Module common
                 End If
                 If rs15.State = 1 Then rs15.Close()
                 ' The sign of the summed other adjustments is dropped, so ocb ends up as a
-                ' positive credit-side figure. A non-null sum here is assigned over the debit-note
+                ' positive credit-side figure. A non-null sum here is added to the debit-note
                 ' total taken above.
                 rs15.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# ", G_Con, CursorTypeEnum.adOpenStatic)
                 If Not IsDBNull(rs15.Fields("puractot").Value) Then
                     If rs15.Fields("puractot").Value > 0 Then
-                        ocb = Format(rs15.Fields("puractot").Value, "#########0.00")
+                        ocb = ocb + Format(rs15.Fields("puractot").Value, "#########0.00")
                     Else
-                        ocb = Format(rs15.Fields("puractot").Value * (-1), "#########0.00")
+                        ocb = ocb + Format(rs15.Fields("puractot").Value * (-1), "#########0.00")
                     End If
                 End If
 
@@ -359,7 +361,14 @@ Partial Module common
         ' its trailing zeros when turned into a string.
         opstr = aa1 & "|PMS|" & aa2
         ReturnBalance_Closing = opstr
+        CloseBalanceRecordsets(rs, rs1, rs2, rs8, rs9, rs10, rs11, rs12, rs13, rs14, rs15, rs16, rs18, rs24, rs25, rs26, rs27, rs28, rs29, rs30, rs31, rs32, rs33, rs34, rs35)
 
     End Function
+
+    Private Sub CloseBalanceRecordsets(ByVal ParamArray rsl() As Recordset)
+        For Each r As Recordset In rsl
+            If r IsNot Nothing AndAlso r.State = 1 Then r.Close()
+        Next
+    End Sub
 
 End Module
