@@ -284,7 +284,7 @@ Partial Module common
         Dim tStrFileName As String
         tStrFileName = System.IO.Path.Combine(WArea, file)
 
-        If Not System.IO.File.Exists(tStrFileName + ".accdb") Then
+        If Not System.IO.File.Exists(tStrFileName + If(databasetype1.ToUpper = "ACCDB", ".accdb", ".mdb")) Then
             tStrFileName = file
         End If
 
@@ -311,7 +311,7 @@ Partial Module common
                 OLDcnn = New System.Data.OleDb.OleDbConnection(pmsDynConstr)
                 OLDcnn.Open()
             Catch ex As Exception
-                If ex.ToString.ToUpper.Contains("Not a valid file name.".ToUpper) Then
+                If ex.ToString.ToUpper.Contains("Not a valid file name.".ToUpper) AndAlso tStrFileName <> file Then
                     tStrFileName = file
 
                     OLDcnn.Dispose()
@@ -348,7 +348,7 @@ Partial Module common
 
                 OLDcnn.Open()
             Catch ex As Exception
-                If ex.ToString.ToUpper.Contains("Not a valid file name.".ToUpper) Then
+                If ex.ToString.ToUpper.Contains("Not a valid file name.".ToUpper) AndAlso tStrFileName <> file Then
                     tStrFileName = file
 
                     OLDcnn.Dispose()
@@ -410,6 +410,7 @@ Partial Module common
             Dim objFSO As System.IO.DirectoryInfo
             Dim objfile As System.IO.FileInfo
             Dim st As String
+            Dim picked As Boolean = False
 
             '------getting real free space on pc based on drive path.
             If (BrowseLocation <> "") Then
@@ -439,6 +440,7 @@ Partial Module common
 
                 If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     st = FolderBrowserDialog1.SelectedPath
+                    picked = True
                 Else
                     Return "003"
                 End If
@@ -450,7 +452,7 @@ Partial Module common
                 Dim OriginalFiles As System.IO.FileSystemInfo() = OriginalFolder.GetFileSystemInfos("*.*")
                 Dim OriginalfoldCount As System.IO.DirectoryInfo() = BackupFolder.GetDirectories()
                 Dim BackupFiles As System.IO.FileSystemInfo() = BackupFolder.GetFileSystemInfos("*.*")
-                If OriginalFiles.Length >= (BackupFiles.Length - OriginalfoldCount.Length) Then
+                If OriginalFiles.Length >= (BackupFiles.Length - OriginalfoldCount.Length) And Not picked Then
                     lblBackLocation.Text = st
                     dmFileContent = dmFileContent + vbNewLine + "---------------------------<" + "Full BackUp" + ">--------------------------------" + vbNewLine + lblBackLocation.Text + vbNewLine + "------------------------------------------------------------------------"
                     lbxStatus.Text = "Backup Found! No Need To Take Again."
@@ -460,8 +462,7 @@ Partial Module common
                     dmFileContent = dmFileContent + vbNewLine + "---------------------------<" + "Full BackUp" + ">--------------------------------" + vbNewLine + copylocation + vbNewLine + "------------------------------------------------------------------------"
                 End If
             Else
-                System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\" & "P" & Format(Date.Now, "ddMMyy"))
-                st = My.Application.Info.DirectoryPath & "\" & "P" & Format(Date.Now, "ddMMyy")
+                System.IO.Directory.CreateDirectory(st)
                 copylocation = st
                 dmFileContent = dmFileContent + vbNewLine + "---------------------------<" + "Full BackUp" + ">--------------------------------" + vbNewLine + copylocation + vbNewLine + "------------------------------------------------------------------------"
             End If
