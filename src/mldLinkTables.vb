@@ -294,19 +294,10 @@ Module mldLinkTables
                     tbl.Properties("jet OLEDB:Link Provider String").Value = ProviderName
                     tbl.Properties("jet OLEDB:Link Datasource").Value = DbName & ".accdb"
                     tbl.Properties("jet OLEDB:Remote Table Name").Value = TableToLink
-                    Try
-                        ' Append fails if the name is already taken, so any existing table of this
-                        ' name is dropped first. That includes a local table with data, not just a
-                        ' stale link.
-                        cat.Tables.Delete(TableToLink)
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        ' If Append fails after the delete succeeded, the table is simply absent
-                        ' from the catalog.
-                        cat.Tables.Append(tbl)
-                    Catch ex As Exception
-                    End Try
+                    ' Append fails if the name is already taken, so any existing table of this
+                    ' name, a local table with data as well as a stale link, is replaced; it is
+                    ' kept only when the new link cannot be appended.
+                    ReplaceTableKeepingOld(cat, tbl, TableToLink)
                     cat.Tables.Refresh()
                     cat = Nothing
                     tbl = Nothing
@@ -413,14 +404,7 @@ Module mldLinkTables
                     tbl.Properties("jet OLEDB:Link Provider String").Value = ProviderName
                     tbl.Properties("jet OLEDB:Link Datasource").Value = DbName & ".accdb"
                     tbl.Properties("jet OLEDB:Remote Table Name").Value = TableToLink
-                    Try
-                        cat.Tables.Delete(TableToLink)
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        cat.Tables.Append(tbl)
-                    Catch ex As Exception
-                    End Try
+                    ReplaceTableKeepingOld(cat, tbl, TableToLink)
                     cat.Tables.Refresh()
                     cat = Nothing
                     tbl = Nothing
@@ -512,21 +496,44 @@ Module mldLinkTables
             tbl.Properties("jet OLEDB:Link Provider String").Value = ProviderName
             tbl.Properties("jet OLEDB:Link Datasource").Value = DbName & ".accdb"
             tbl.Properties("jet OLEDB:Remote Table Name").Value = TableToLink
-            Try
-                ' Any existing table or link with this name is removed before the new link is
-                ' appended, so a stale target never survives.
-                cat.Tables.Delete(TableToLink)
-            Catch ex As Exception
-            End Try
-            Try
-                cat.Tables.Append(tbl)
-            Catch ex As Exception
-
-            End Try
+            ' Any existing table or link with this name is replaced by the new link, and it is
+            ' kept only when the new link cannot be appended.
+            ReplaceTableKeepingOld(cat, tbl, TableToLink)
 
             cat.Tables.Refresh()
             cat = Nothing
             tbl = Nothing
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Appends the link tbl in place of any table or link named TableToLink. The old one is
+    ''' renamed aside first and dropped only after the append succeeds, so a link that cannot be
+    ''' made leaves it as it was.
+    ''' </summary>
+    Private Sub ReplaceTableKeepingOld(ByVal cat As Object, ByVal tbl As Object, ByVal TableToLink As String)
+        Dim OldName As String = "tmp" & Guid.NewGuid.ToString("N")
+        Dim HasOld As Boolean = False
+        Try
+            cat.Tables(TableToLink).Name = OldName
+            HasOld = True
+        Catch ex As Exception
+        End Try
+        Try
+            cat.Tables.Append(tbl)
+        Catch ex As Exception
+            Try
+                If HasOld Then cat.Tables(OldName).Name = TableToLink
+            Catch ex1 As Exception
+            End Try
+            Exit Sub
+        End Try
+        Try
+            If HasOld Then
+                cat.Tables.Refresh()
+                cat.Tables.Delete(OldName)
+            End If
         Catch ex As Exception
         End Try
     End Sub
@@ -606,14 +613,7 @@ Module mldLinkTables
                     tbl.Properties("jet OLEDB:Link Provider String").Value = ProviderName
                     tbl.Properties("jet OLEDB:Link Datasource").Value = DbName & ".accdb"
                     tbl.Properties("jet OLEDB:Remote Table Name").Value = TableToLink
-                    Try
-                        cat.Tables.Delete(TableToLink)
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        cat.Tables.Append(tbl)
-                    Catch ex As Exception
-                    End Try
+                    ReplaceTableKeepingOld(cat, tbl, TableToLink)
                     cat.Tables.Refresh()
                     cat = Nothing
                     tbl = Nothing

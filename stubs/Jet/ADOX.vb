@@ -33,7 +33,19 @@ Namespace Global.ADOX
     End Class
 
     Public Class Table
+        Private tableName As String
+        ' The name the file holds a table read from Tables under: setting Name renames it there.
+        Friend Stored As String
+
         Public Property Name As String
+            Get
+                Return tableName
+            End Get
+            Set(ByVal value As String)
+                If Stored IsNot Nothing Then ParentCatalog.Tables.Rename(Stored, value) : Stored = value
+                tableName = value
+            End Set
+        End Property
         Public Property ParentCatalog As Catalog
         Public ReadOnly Property Properties As New Properties
     End Class
@@ -52,7 +64,7 @@ Namespace Global.ADOX
                 Dim name As String = CStr(Index)
                 Dim db As JetDb = cat.Engine
                 Dim t As New Table With {.Name = name, .ParentCatalog = cat}
-                Dim link As Object() = db.Links().FirstOrDefault(Function(l) String.Equals(CStr(l(0)), name, StringComparison.OrdinalIgnoreCase))
+                Dim link As Object() = FindLink(db, name)
                 If link IsNot Nothing Then
                     t.Name = CStr(link(0))
                     t.Properties("Jet OLEDB:Create Link").Value = True
@@ -67,6 +79,7 @@ Namespace Global.ADOX
                 Else
                     Throw JetDb.JetError("Item cannot be found in the collection corresponding to the requested name or ordinal.")
                 End If
+                t.Stored = t.Name
                 Return t
             End Get
         End Property
@@ -78,7 +91,7 @@ Namespace Global.ADOX
         Public Sub Delete(ByVal Item As Object)
             Dim name As String = CStr(Item)
             Dim db As JetDb = cat.Engine
-            Dim link As Object() = db.Links().FirstOrDefault(Function(l) String.Equals(CStr(l(0)), name, StringComparison.OrdinalIgnoreCase))
+            Dim link As Object() = FindLink(db, name)
             If link IsNot Nothing Then
                 db.Execute("DELETE FROM main.MSysLinks WHERE Name = ? COLLATE NOCASE", New List(Of Object) From {name}, False)
                 If db.HasTable("temp", name) Then db.Execute("DROP VIEW temp." & JetDb.Quote(name), Nothing, False)
@@ -90,12 +103,29 @@ Namespace Global.ADOX
             End If
         End Sub
 
+        ''' <summary>Renames a link, or a local table.</summary>
+        Friend Sub Rename(ByVal oldName As String, ByVal newName As String)
+            Dim db As JetDb = cat.Engine
+            Dim link As Object() = FindLink(db, oldName)
+            If link IsNot Nothing Then
+                If db.HasTable("temp", oldName) Then db.Execute("DROP VIEW temp." & JetDb.Quote(oldName), Nothing, False)
+                db.Execute("UPDATE main.MSysLinks SET Name = ? WHERE Name = ? COLLATE NOCASE", New List(Of Object) From {newName, oldName}, False)
+                db.MakeLink(newName, CStr(link(1)), CStr(link(2)))
+            Else
+                db.Execute("ALTER TABLE main." & JetDb.Quote(oldName) & " RENAME TO " & JetDb.Quote(newName), Nothing, False)
+            End If
+        End Sub
+
+        Private Shared Function FindLink(ByVal db As JetDb, ByVal name As String) As Object()
+            Return db.Links().FirstOrDefault(Function(l) String.Equals(CStr(l(0)), name, StringComparison.OrdinalIgnoreCase))
+        End Function
+
         ''' <summary>Appends a link (a Table with "Jet OLEDB:Create Link" True) to the file.</summary>
         Public Sub Append(ByVal Item As Object)
             Dim t As Table = CType(Item, Table)
             Dim db As JetDb = cat.Engine
             If Not CBool(If(t.Properties("Jet OLEDB:Create Link").Value, False)) Then Throw JetDb.JetError("Table '" & t.Name & "' has no columns.")
-            If db.HasTable("main", t.Name) OrElse db.Links().Any(Function(l) String.Equals(CStr(l(0)), t.Name, StringComparison.OrdinalIgnoreCase)) Then
+            If db.HasTable("main", t.Name) OrElse FindLink(db, t.Name) IsNot Nothing Then
                 Throw JetDb.JetError("Table '" & t.Name & "' already exists.")
             End If
             Dim database As String = t.Properties.Text("Jet OLEDB:Link Datasource")
