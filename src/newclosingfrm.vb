@@ -66,6 +66,7 @@ Public Class newclosingfrm
         Else
             chkCurrentstock.Checked = True
         End If
+        rs.Close()
 
         Dim rs1 As New ADODB.Recordset
 
