@@ -137,7 +137,7 @@ Partial Public Class pmsCompare
             While Rs3.EOF = False
                 ' Rows with an empty batch number are skipped entirely. They also leave the
                 ' previous key b unchanged.
-                If Rs3.Fields("Batchno").Value <> "" Then
+                If Not IsDBNull(Rs3.Fields("Batchno").Value) AndAlso Rs3.Fields("Batchno").Value <> "" Then
                     If Rs3.Fields("Pno1").Value <> "" Then
                         strpno1 = Rs3.Fields("Pno1").Value
                     Else
@@ -148,9 +148,9 @@ Partial Public Class pmsCompare
                     Else
                         strbatch = ""
                     End If
-                    ' The key is Pno1 text followed by the batch with no separator. For example,
-                    ' Pno1 12 with batch B7 gives "12B7".
-                    c = strpno1 + strbatch
+                    ' The key is Pno1 text, a separator, then the batch, so different pairs never
+                    ' give the same key.
+                    c = strpno1 & vbNullChar & strbatch
                     ' Only compares with the row just before this one, so only adjacent duplicates
                     ' are skipped; this is why the query is sorted. On the first row b is Nothing,
                     ' which VB compares as "", so the first row always proceeds.
@@ -220,7 +220,7 @@ Partial Public Class pmsCompare
                     ' The key is updated after every row with a batch, including rows skipped as
                     ' duplicates, so a run of three or more equal pairs still results in one
                     ' check.
-                    b = strpno1 + strbatch
+                    b = strpno1 & vbNullChar & strbatch
                 End If
                 Rs3.MoveNext()
 
