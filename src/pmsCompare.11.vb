@@ -9,8 +9,7 @@ Partial Public Class pmsCompare
     ''' are left out.
     ''' </summary>
     Private Sub CompareExportToExcel(ByVal ttl As String, ByVal dg As DataGridView, Optional ByVal StartCol As Integer = 1)
-        On Error Resume Next
-        On Error Resume Next
+        On Error GoTo ExportErr
         Dim j, i As Integer
         Dim sh As Object
         Dim L1, C1 As Object
@@ -41,9 +40,9 @@ Partial Public Class pmsCompare
         For j = 0 To dg.RowCount - 1
             C1 = 1
             For i = StartCol To dg.ColumnCount - 1
-                ' A null cell value raises an error here. The assignment is then skipped and that
-                ' sheet cell stays blank.
-                sh.cells(L1, C1).value = dg.Item(i, j).Value.ToString
+                ' A null cell value is written as an empty string, so that sheet cell stays
+                ' blank.
+                sh.cells(L1, C1).value = Convert.ToString(dg.Item(i, j).Value)
                 C1 = C1 + 1
             Next
             L1 = L1 + 1
@@ -55,6 +54,9 @@ Partial Public Class pmsCompare
         sh = Nothing
         xlapp = Nothing
         xlap1 = Nothing
+        Exit Sub
+ExportErr:
+        MessageBox.Show(Me, "Export To Excel Failed: " & Err.Description, "Export To Excel", Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
     Private Sub btnAcExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAcExport.Click
         If dg1.RowCount > 0 Then
@@ -125,9 +127,8 @@ Partial Public Class pmsCompare
         Next
     End Sub
     Public Function DataFetching_AccountWise() As Boolean
-        ' A failing statement is skipped and execution continues, so the function still reaches
-        ' Return True after an earlier step fails.
-        On Error Resume Next
+        ' A failing statement raises the error to the caller, pmsshowDiffData, which reports it.
+        On Error GoTo 0
         Dim strSql As String
         strSql = "Select 'Sale' as Tp, b.pcode,b.pname, sum(dramount) as DRAmt , sum(cramount)  as CRAmt From(openingbalance As p left Join [party] As b On p.pcode=b.pcode) group by b.pcode,b.pname UNION  Select 'Sale' as Tp, b.pcode,b.pname, sum(p.gross -p.paid )as DRAmt , 0 as CRAmt From(MSALE As p left Join [party] As b On p.pcode=b.pcode)  where p.gross>p.paid and p.invoicetype=2 group by b.pcode,b.pname UNION   Select 'TOUT' as Tp, b.pcode,b.pname, sum(p.gross -p.paid )as DRAmt , 0 as CRAmt  From (MTRANSFEROUT As p left Join [party] as b on p.pcode=b.pcode)   where p.gross>p.paid and p.invoicetype=2  group by b.pcode,b.pname  UNION  Select 'CDT' AS TP,b.pcode,b.pname, 0 as DRAmt , Sum(p.gross -p.paid ) as CRAmt From (MCREDIT As p left Join [party] as b on p.pcode=b.pcode)   where p.gross>p.paid    group by b.pcode,b.pname  UNION  Select 'DBT' AS TP,b.pcode,b.pname, Sum(p.gross -p.paid ) as DRAmt , 0 as CRAmt From (MDEBIT As p left Join [party] as b on p.pcode=b.pcode)   where p.gross>p.paid  group by b.pcode,b.pname UNION  Select 'PUR' AS TP,b.pcode,b.pname, 0 as DRAmt , Sum(p.gross -p.paid ) as CRAmt From (MPURCHASE As p left Join [party] as b on p.pcode=b.pcode)   where p.gross>p.paid  and p.invoicetype=2 group by b.pcode,b.pname  UNION  Select 'TIN' AS TP,b.pcode,b.pname, 0 as DRAmt , Sum(p.gross -p.paid ) as CRAmt From (MTRANSFERIN As p left Join [party] as b on p.pcode=b.pcode)   where p.gross>p.paid  and p.invoicetype=2 group by b.pcode,b.pname UNION  Select 'MRT' AS TP,b.pcode,b.pname, 0 as DRAmt , Sum(p.cramount -p.paid ) as CRAmt From(MMONEYDETAIL As p left Join [party] as b on p.pcode=b.pcode)   where p.cramount>p.paid AND p.acctype='Cr'  group by b.pcode,b.pname  UNION  Select 'VHR' AS TP,b.pcode,b.pname, Sum(p.Dramount -p.paid ) as DRAmt , 0 as CRAmt  From (MVOUCHERDETAIL As p left Join [party] as b on p.pcode=b.pcode)   where p.dramount>p.paid AND p.acctype='Dr'  group by b.pcode,b.pname  UNION  Select 'JRL(DR)' AS TP,b.pcode,b.pname, Sum(p.Dramount -p.paid ) as DRAmt , 0 as CRAmt From (JOURNALDETAIL As p left Join [party] as b on p.pcode=b.pcode)   where p.dramount>p.paid AND p.acctype='Dr'  group by b.pcode,b.pname  UNION  Select 'JRL(CR)' AS TP,b.pcode,b.pname, 0 as DRAmt , Sum(p.Cramount -p.paid ) as CRAmt From (JOURNALDETAIL As p left Join [party] as b on p.pcode=b.pcode)   where p.Cramount>p.paid AND p.acctype='Cr'   group by b.pcode,b.pname"
         ' The opening balance is netted onto a single side, then each transaction table adds its
