@@ -74,10 +74,11 @@ Partial Public Class pmsCompare
     End Sub
 
     Private Sub btnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShow.Click
-        ' Any runtime error here is skipped and execution resumes at the next line, so a failure
+        ' A failure in the difference computation is reported and stops the display. Any other
+        ' runtime error here is skipped and execution resumes at the next line, so a failure
         ' in one grid step does not stop the rest of the display.
         On Error Resume Next
-        pmsshowDiffData()
+        If Not pmsshowDiffData() Then Return
         ' The label text doubles as the closing-mode flag set on load. The literal "Account Wise
         ' Closing" must stay identical in every place it is compared.
         If Not lblAccountStyle.Text = "Account Wise Closing" Then
@@ -215,7 +216,13 @@ Partial Public Class pmsCompare
         ' The database is copied before any save step runs, so the pre-update state remains on
         ' disk. Because "file" is joined with "." and databaseType, it is expected to hold the
         ' path without the extension.
+        Err.Clear()
         System.IO.File.Copy(file + "." + databaseType, Fn1)
+        If Err.Number <> 0 Then
+            JK_Modprogress.JK_CloseProgressbar()
+            MessageBox.Show(Me, "Current Database Backup Could Not Be Taken. No Data Has Been Updated." + vbCrLf + vbCrLf + Err.Description, "Data Comparision", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         Dim accountInsert As Integer = 0
         Dim stockInsert As Integer = 0
         If dg1.Rows.Count > 0 Then
