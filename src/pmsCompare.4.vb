@@ -6,9 +6,9 @@ Partial Public Class pmsCompare
 
     Function pmsshowDiffData()
         Dim Thrd As String
-        ' Any statement that throws below is skipped and the next one runs. A failed fetch or
-        ' update therefore raises no error, and the function still returns True.
-        On Error Resume Next
+        ' Any statement that throws below jumps to the handler at the end, which reports the
+        ' error, closes the progress bar and connections, and returns False.
+        On Error GoTo pmsshowDiffData_Err
         dg1.DataSource = Nothing
         dg1.Rows.Clear()
 
@@ -180,6 +180,13 @@ Partial Public Class pmsCompare
         If OldCon.State = ConnectionState.Open Then OldCon.Close()
         tc1.SelectedTab = TabPage1
         Return True
+pmsshowDiffData_Err:
+        Dim ErrText As String = Err.Description
+        JK_CloseProgressbar()
+        If G_Con_PCom.State = ConnectionState.Open Then G_Con_PCom.Close()
+        If OldCon IsNot Nothing AndAlso OldCon.State = ConnectionState.Open Then OldCon.Close()
+        MessageBox.Show(Me, "Differences Could Not Be Found." + vbCrLf + vbCrLf + ErrText, "Data Comparision", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Return False
     End Function
     ''' <summary>
     ''' Builds one row per distinct account, with its opening debit and credit taken from columns 4
