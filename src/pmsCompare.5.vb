@@ -117,6 +117,7 @@ Partial Public Class pmsCompare
         ' values and OP hold opening values.
         For Each dRow As DataRow In dt1.Rows
             note = ""
+            noteOPQty = ""
             r = dt.NewRow
             dt.Rows.Add(r)
 
@@ -147,12 +148,20 @@ Partial Public Class pmsCompare
 
             ' A mismatch appends the "<r>" marker to the CL cell text. The grid loop later strips
             ' the marker and colours both the CL and OP cells.
-            If dRow("c_quantity") <> dRow("o_quantity") Then
+            If Math.Round(CDbl(dRow("c_quantity")), 5) <> Math.Round(CDbl(dRow("o_quantity")), 5) Then
                 r("CL Qty") = r("CL Qty") & "<r>"
                 If note = "" Then
                     note = "Quantity"
                 Else
                     note = note + ", " + "Quantity"
+                End If
+            End If
+            If Not IsDBNull(dRow("c_expdate")) AndAlso Not IsDBNull(dRow("o_expdate")) AndAlso CDate(dRow("c_expdate")) <> CDate(dRow("o_expdate")) Then
+                r("CL ExpDate") = r("CL ExpDate") & "<r>"
+                If note = "" Then
+                    note = "ExpDate"
+                Else
+                    note = note + ", " + "ExpDate"
                 End If
             End If
             If Val(dRow("c_salerate").ToString()) <> Val(dRow("o_salerate").ToString()) Then
@@ -209,7 +218,7 @@ Partial Public Class pmsCompare
             ' so the row is "Will Not Be Updated" and flagged.
             currQty = dRow("c_quantity")
             currQty1 = dRow("o_quantity")
-            curStock = dRow("CurrentStock")
+            curStock = If(IsDBNull(dRow("CurrentStock")), 0, CDbl(dRow("CurrentStock")))
             If currQty1 = curStock And currQty <> currQty1 Then
                 noteOPQty = "Opening And Stock Will Be Updated."
             Else
