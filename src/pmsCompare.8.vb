@@ -9,6 +9,8 @@ Partial Public Class pmsCompare
 
     Public Function SaveStockData() As Integer
         Dim a As Integer, c As Integer, d As Integer, recCtr As Integer
+        Dim rowIdx As Integer = -1
+        Dim titleDone As Boolean = False
         ' Any runtime error in this function jumps to l1, which appends the failing row to the
         ' _Err log.
         On Error GoTo l1
@@ -25,8 +27,8 @@ Partial Public Class pmsCompare
         da.Fill(dt)
         da.Dispose()
         Dim np, cn As String
-        ' Backslashes are removed because this value becomes part of the log file name.
-        np = dt.Rows(0).Item("olddatafile").ToString.Replace("\", "")
+        ' Backslashes and colons are removed because this value becomes part of the log file name.
+        np = dt.Rows(0).Item("olddatafile").ToString.Replace("\", "").Replace(":", "")
         ' Keeps only the part of file after its last backslash. For example, "D:\Data\Stock" gives
         ' "Stock".
         cn = file.Substring(file.LastIndexOf("\") + 1, file.Length - file.LastIndexOf("\") - 1)
@@ -56,6 +58,7 @@ Partial Public Class pmsCompare
         Dim newQty, clQty, opQty, opQtyFree, FreeQty, stQty As Double
         Dim isUpdated As Boolean = False
         For Each dr As DataGridViewRow In dgStock.Rows
+            rowIdx = dr.Index
             ' Rows that are not ticked are skipped, and so are rows marked "X". Column 1 holds the
             ' action: "->" updates rates and quantity, "+" inserts a batch, "<-" zeroes
             ' quantity.
@@ -79,9 +82,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP SaleRate").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "salerate=" & clVal.ToString
+                        UpFlds = "salerate=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", salerate = " & clVal.ToString
+                        UpFlds = UpFlds & ", salerate = " & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| SALERATE> CL:    " & dr.Cells("CL SaleRate").Value.ToString & ", OP: " & dr.Cells("OP SaleRate").Value.ToString
                 End If
@@ -90,9 +93,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP PurRate").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "purchaserate=" & clVal.ToString
+                        UpFlds = "purchaserate=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", purchaserate=" & clVal.ToString
+                        UpFlds = UpFlds & ", purchaserate=" & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| PURRATE> CL: " & dr.Cells("CL PurRate").Value.ToString & ", OP: " & dr.Cells("OP PurRate").Value.ToString
                 End If
@@ -100,9 +103,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP MRP").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "mrp=" & clVal.ToString
+                        UpFlds = "mrp=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", mrp=" & clVal.ToString
+                        UpFlds = UpFlds & ", mrp=" & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| MRP> CL: " & dr.Cells("CL MRP").Value.ToString & ", OP: " & dr.Cells("OP MRP").Value.ToString
                 End If
@@ -112,9 +115,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP InstRate").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "instrate=" & clVal.ToString
+                        UpFlds = "instrate=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", instrate=" & clVal.ToString
+                        UpFlds = UpFlds & ", instrate=" & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| INSTRATE> CL: " & dr.Cells("CL InstRate").Value.ToString & ", OP: " & dr.Cells("OP InstRate").Value.ToString
                 End If
@@ -123,9 +126,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP NetRate").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "netrate=" & clVal.ToString
+                        UpFlds = "netrate=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", netrate=" & clVal.ToString
+                        UpFlds = UpFlds & ", netrate=" & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| NETRATE> CL: " & dr.Cells("CL NetRate").Value.ToString & ", OP: " & dr.Cells("OP NetRate").Value.ToString
                 End If
@@ -134,9 +137,9 @@ Partial Public Class pmsCompare
                 opVal = Val(dr.Cells("OP TradeRate").Value.ToString)
                 If clVal <> opVal Then
                     If UpFlds = "" Then
-                        UpFlds = "TradeRate=" & clVal.ToString
+                        UpFlds = "TradeRate=" & Str(clVal)
                     Else
-                        UpFlds = UpFlds & ", TradeRate=" & clVal.ToString
+                        UpFlds = UpFlds & ", TradeRate=" & Str(clVal)
                     End If
                     CcMsg = CcMsg & "| TRADERATE> CL: " & dr.Cells("CL TradeRate").Value.ToString & ", OP: " & dr.Cells("OP TradeRate").Value.ToString
                 End If
@@ -156,9 +159,9 @@ Partial Public Class pmsCompare
                         newQty = clQty
                     End If
                     If UpFlds = "" Then
-                        UpFlds = "quantity=" & newQty.ToString
+                        UpFlds = "quantity=" & Str(newQty)
                     Else
-                        UpFlds = UpFlds & ", quantity=" & newQty.ToString
+                        UpFlds = UpFlds & ", quantity=" & Str(newQty)
                     End If
                 ElseIf stQty = opQty And clQty <> opQty Then
                     If FreeQty > 0 Then
@@ -176,9 +179,9 @@ Partial Public Class pmsCompare
                         newQty = clQty
                     End If
                     If UpFlds = "" Then
-                        UpFlds = "quantity=" & newQty.ToString
+                        UpFlds = "quantity=" & Str(newQty)
                     Else
-                        UpFlds = UpFlds & ", quantity=" & newQty.ToString
+                        UpFlds = UpFlds & ", quantity=" & Str(newQty)
                     End If
                 Else
                     ' In every other case the quantity is only ever raised, when the closing
@@ -190,9 +193,9 @@ Partial Public Class pmsCompare
                             newQty = clQty
                         End If
                         If UpFlds = "" Then
-                            UpFlds = "quantity=" & newQty.ToString
+                            UpFlds = "quantity=" & Str(newQty)
                         Else
-                            UpFlds = UpFlds & ", quantity=" & newQty.ToString
+                            UpFlds = UpFlds & ", quantity=" & Str(newQty)
                         End If
                     End If
                 End If
@@ -200,27 +203,29 @@ Partial Public Class pmsCompare
                 ' only rates changed.
                 CcMsg = CcMsg & "| Qty> CL: " & dr.Cells("CL Qty").Value.ToString & ", OP: " & dr.Cells("OP Qty").Value.ToString
 
-                sql = "Update prodstockopening set " & UpFlds & " where pno1=? and Batchno=?"
-                cmd = New OleDbCommand()
-                cmd.CommandText = sql
-                cmd.Connection = Con
-                ' OLE DB parameters are positional. The order of AddWithValue calls must match the
-                ' order of the ? markers, and the parameter names are ignored.
-                cmd.Parameters.AddWithValue("@pno1", Val(dr.Cells("code").Value.ToString))
-                cmd.Parameters.AddWithValue("@batchno", dr.Cells("Batch No").Value.ToString)
-                ' a, c and d add up the rows affected by inserts, zeroings and updates. The ledger
-                ' is rechecked only if at least one row changed.
-                d = cmd.ExecuteNonQuery() + d
-                cmd.Dispose()
+                If UpFlds <> "" Then
+                    sql = "Update prodstockopening set " & UpFlds & " where pno1=? and Batchno=?"
+                    cmd = New OleDbCommand()
+                    cmd.CommandText = sql
+                    cmd.Connection = Con
+                    ' OLE DB parameters are positional. The order of AddWithValue calls must match the
+                    ' order of the ? markers, and the parameter names are ignored.
+                    cmd.Parameters.AddWithValue("@pno1", Val(dr.Cells("code").Value.ToString))
+                    cmd.Parameters.AddWithValue("@batchno", dr.Cells("Batch No").Value.ToString)
+                    ' a, c and d add up the rows affected by inserts, zeroings and updates. The ledger
+                    ' is rechecked only if at least one row changed.
+                    d = cmd.ExecuteNonQuery() + d
+                    cmd.Dispose()
+                End If
                 CcMsg = vbCrLf & recCtr.ToString.PadLeft(4) & ". " & CcMsg
             ElseIf dr.Cells(1).Value = "+" Then
                 recCtr = recCtr + 1
                 ' Only the key goes in as parameters; the quantity and rates are the Val results
                 ' written into the SQL text.
                 sql = "INSERT INTO prodstockopening (PNO1,batchno, quantity, salerate, purchaserate, mrp, instrate, traderate, netrate)" & _
-                                                      "values(?,?," & Val(dr.Cells("CL Qty").Value.ToString).ToString & "," & Val(dr.Cells("CL SaleRate").Value.ToString).ToString & "," & Val(dr.Cells("CL PurRate").Value.ToString).ToString & _
-                                                      "," & Val(dr.Cells("CL MRP").Value.ToString).ToString & "," & Val(dr.Cells("CL InstRate").Value.ToString).ToString & _
-                                                      "," & Val(dr.Cells("CL TradeRate").Value.ToString).ToString & "," & Val(dr.Cells("CL NetRate").Value.ToString).ToString & ")"
+                                                      "values(?,?," & Str(Val(dr.Cells("CL Qty").Value.ToString)) & "," & Str(Val(dr.Cells("CL SaleRate").Value.ToString)) & "," & Str(Val(dr.Cells("CL PurRate").Value.ToString)) & _
+                                                      "," & Str(Val(dr.Cells("CL MRP").Value.ToString)) & "," & Str(Val(dr.Cells("CL InstRate").Value.ToString)) & _
+                                                      "," & Str(Val(dr.Cells("CL TradeRate").Value.ToString)) & "," & Str(Val(dr.Cells("CL NetRate").Value.ToString)) & ")"
                 cmd = New OleDbCommand()
                 cmd.CommandText = sql
                 cmd.Connection = Con
@@ -260,14 +265,16 @@ Partial Public Class pmsCompare
                 End If
             End If
             If CcMsg <> "" Then
-                ' The title is written only before the first counted record.
-                If recCtr = 1 Then
+                ' The title is written only before the first logged record.
+                If Not titleDone Then
+                    titleDone = True
                     CcMsg = "Comparision And Conversion Details" & vbCrLf & "==============================================================" & vbCrLf & CcMsg
                 End If
                 ' Append mode creates the file on first use and adds to it afterwards.
                 My.Computer.FileSystem.WriteAllText(Str3, CcMsg, True)
             End If
         Next
+        rowIdx = -1
         If (a + c + d) > 0 Then
             StockLedgerProductCheck_Compare(Con.ConnectionString)
         End If
@@ -282,7 +289,9 @@ l1:
             lgMsg = Err.Description & vbCrLf
         End If
         tctr = tctr + 1
-        lgMsg = lgMsg & recCtr.ToString.PadRight(10) & dgStock.Rows(recCtr - 1).Cells(3).Value.ToString.PadRight(30) & dgStock.Rows(recCtr - 1).Cells(2).Value.ToString.PadRight(6) & dgStock.Rows(recCtr - 1).Cells(4).Value.ToString.PadRight(15) & dgStock.Rows(recCtr - 1).Cells(6).Value.ToString.PadRight(8) & dgStock.Rows(recCtr - 1).Cells(7).Value.ToString.PadRight(8) & dgStock.Rows(recCtr - 1).Cells(24).Value.ToString.PadRight(8) & dgStock.Rows(recCtr - 1).Cells(23).Value.ToString.PadRight(8) & dgStock.Rows(recCtr - 1).Cells(5).Value.ToString.PadRight(10) & vbCrLf
+        If rowIdx >= 0 Then
+            lgMsg = lgMsg & recCtr.ToString.PadRight(10) & dgStock.Rows(rowIdx).Cells(3).Value.ToString.PadRight(30) & dgStock.Rows(rowIdx).Cells(2).Value.ToString.PadRight(6) & dgStock.Rows(rowIdx).Cells(4).Value.ToString.PadRight(15) & dgStock.Rows(rowIdx).Cells(6).Value.ToString.PadRight(8) & dgStock.Rows(rowIdx).Cells(7).Value.ToString.PadRight(8) & dgStock.Rows(rowIdx).Cells(24).Value.ToString.PadRight(8) & dgStock.Rows(rowIdx).Cells(23).Value.ToString.PadRight(8) & dgStock.Rows(rowIdx).Cells(5).Value.ToString.PadRight(10) & vbCrLf
+        End If
         My.Computer.FileSystem.WriteAllText(Str4, lgMsg, True)
         lgMsg = ""
         ' Resume Next continues at the statement after the one that failed, so the remaining
