@@ -20,9 +20,9 @@ Partial Public Class pmsCompare
     ''' </summary>
     Public Sub StockLedgerProductCheck_Compare(ByVal conStr As String)
 
-        ' Any runtime error jumps to err_Renanganbatch, whose Resume Next continues at the
-        ' statement after the failing one. A failed query therefore leaves its step unapplied
-        ' while the remaining steps still run.
+        ' Any runtime error jumps to err_Renanganbatch, which closes the connection and the
+        ' progress bar and raises the error to the caller. No later step runs after a failed
+        ' query.
         On Error GoTo err_Renanganbatch
 
         Dim sc As String
@@ -499,16 +499,19 @@ Partial Public Class pmsCompare
             noOfRows = 0
             noOfRows = cmd.ExecuteNonQuery()
         End Using
-        ' The connection is closed only here or on a cancel; the earlier steps all share this one
-        ' open connection.
+        ' The connection is closed here, on a cancel or on an error; the earlier steps all share
+        ' this one open connection.
         If sqlCon.State = ConnectionState.Open Then sqlCon.Close()
         noOfRows2 += noOfRows
 
         System.GC.Collect()
         System.GC.WaitForPendingFinalizers()
+        Exit Sub
 
 err_Renanganbatch:
-        Resume Next
+        If sqlCon IsNot Nothing AndAlso sqlCon.State = ConnectionState.Open Then sqlCon.Close()
+        JK_CloseProgressbar()
+        Err.Raise(Err.Number, Err.Source, Err.Description)
 
     End Sub
 #End Region
