@@ -159,7 +159,7 @@ Partial Public Class pmsCompare
                   " From (" & tblName & " As p left Join " & asReturnQueryConnection() & ".[openingbalance] as b on '" & OpngPrefix & "'+p.sno=b.[no1] ) " & _
                   " left join party on p.pcode=party.pcode" & _
                   " where (p.invamt-p.paid)<>b.cramount And b.[type]='Purchase' and b.[date]=p.invdate and (b.[date] >=#" & Format(FromDate, "MM/dd/yyyy") & "# and  b.[date]<=#" & Format(toDate, "MM/dd/yyyy") & "#) " & _
-                  " and (b.paid=0 or b.paid<b.dramount or (p.invamt-p.paid)<>b.dramount) " & _
+                  " and (b.paid=0 or b.paid<b.cramount or (p.invamt-p.paid)<>b.cramount) " & _
                   "  And left(b.[no1]," & OpngPrefix.Trim.Length & ")='" & OpngPrefix & "' "
 
         da = New OleDbDataAdapter(cmdtext, pmsPreviousChk.G_Con_PCom)
