@@ -63,12 +63,14 @@ Module pmsMDLBackGroundWorker
         For I As Integer = 0 To mycol.Count - 1
             pmsURL = mycol(I).ToString.Trim
             Try
-                Dim pmsSTRM As System.IO.Stream = pmsWebclient.OpenRead(pmsURL)
-                Dim pmsReader As New System.IO.StreamReader(pmsSTRM)
-                pmsx = ""
-                pmsx = pmsReader.ReadToEnd
-                pmsSTRM.Close()
-                pmsReader.Close()
+                Using pmsSTRM As System.IO.Stream = pmsWebclient.OpenRead(pmsURL)
+                    Using pmsReader As New System.IO.StreamReader(pmsSTRM)
+                        pmsx = ""
+                        pmsx = pmsReader.ReadToEnd
+                        pmsSTRM.Close()
+                        pmsReader.Close()
+                    End Using
+                End Using
                 pmsCheckInternetConnection = True
                 Exit For
             Catch PmsEx As Exception
