@@ -59,7 +59,7 @@ Public Class pmsThankupage
             + vbNewLine + "UPLOAD TIME:" + Format(Now, "dd/MM/yyyy hh:mm:ss tt")
 
         ' Written to the current working directory, replacing any file of the same name.
-        My.Computer.FileSystem.WriteAllText("uploadInfo_" + Format(Now, "ddMMyyyyhhmmss") + ".txt", uploadLogText, False)
+        My.Computer.FileSystem.WriteAllText("uploadInfo_" + Format(Now, "ddMMyyyyHHmmss") + ".txt", uploadLogText, False)
     End Sub
 
     Private Sub btnFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinish.Click
@@ -67,7 +67,7 @@ Public Class pmsThankupage
         On Error Resume Next
         dmFileContent = dmFileContent + vbNewLine + "------------------------------------------------------------------------" + vbNewLine + "---------------------------< Thank You ! >------------------------------" + vbNewLine + "------------------------------------------------------------------------"
 
-        My.Computer.FileSystem.WriteAllText(pmsFileName + common.Newmdb + "_CLOSINGLOG_" + Format(Now, "ddMMyyyyhhss") + ".txt", dmFileContent, False)
+        My.Computer.FileSystem.WriteAllText(pmsFileName + common.Newmdb + "_CLOSINGLOG_" + Format(Now, "ddMMyyyyHHmmss") + ".txt", dmFileContent, False)
 
         If common.openingSource = 0 Then
             Application.Exit()
@@ -104,7 +104,7 @@ Public Class pmsThankupage
         Dim strCombineMsg As String = "---------------< SMS >---------------" + vbNewLine + smsMsg + vbNewLine + "---------------< Email >---------------" + vbNewLine + strSubject + vbNewLine + strBody + "---------------< END >---------------"
 
         ' Written before the online check, so this file exists even when nothing is sent.
-        My.Computer.FileSystem.WriteAllText("smsInfo_" + Format(Now, "ddMMyyyyhhss") + ".txt", strCombineMsg, False)
+        My.Computer.FileSystem.WriteAllText("smsInfo_" + Format(Now, "ddMMyyyyHHmmss") + ".txt", strCombineMsg, False)
 
         Dim dtYearFrom As Date = CDate(Mytable1000.Fields("PYearFrom").Value)
 		Dim dtYearTo As Date = CDate(Mytable1000.Fields("PYearTo").Value)
