@@ -203,14 +203,14 @@ Partial Module common
             If Not IsDBNull(rstdebitamt.Fields("puractot").Value) Then debitacamt = Format(rstdebitamt.Fields("puractot").Value, "#########0.00")
 
             If rstdebitamt.State = 1 Then rstdebitamt.Close()
-            ' When this sum is not null it replaces the debit-note figure above and is taken as a
+            ' When this sum is not null it is added to the debit-note figure above, taken as a
             ' positive value. A total of -40 and a total of 40 both subtract 40.
             rstdebitamt.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rstdebitamt.Fields("puractot").Value) Then
                 If rstdebitamt.Fields("puractot").Value > 0 Then
-                    debitacamt = Format(rstdebitamt.Fields("puractot").Value, "#########0.00")
+                    debitacamt = debitacamt + Format(rstdebitamt.Fields("puractot").Value, "#########0.00")
                 Else
-                    debitacamt = Format(rstdebitamt.Fields("puractot").Value * -1, "#########0.00")
+                    debitacamt = debitacamt + Format(rstdebitamt.Fields("puractot").Value * -1, "#########0.00")
                 End If
             End If
 
