@@ -90,13 +90,19 @@ Public Class ClosingRunTests
 
     <Fact>
     Public Sub StockLedgerRecomputesTheStockThatOpensTheYear()
-        ' A wrong quantity, and a batch bought and sold that lost its stock row.
+        ' A wrong quantity, and a batch bought and sold that lost its stock row, 10 and 2 free of it
+        ' returned against purchase 1.
         Exec("PMS1.mdb", "update stock set quantity = -5 where batchno = 'PC101'")
         Exec("PMS1.mdb", "delete from stock where batchno = 'PC102'")
+        Exec("PMS1.mdb", "insert into purreturndetail (creditno, pno1, batchno, quantity, quantityfree, status) values ('1', 1, 'PC102', 10, 2, 'F')")
+        ' A posted debit note, beside purchases whose other adjustments add up to 0.
+        Exec("PMS1.mdb", "insert into debit (creditno, creditdate, pcode, gross, amount, postinginaccount) values ('1', #02/10/2026#, 12, 100, 100, true)")
         Using d As New Dialogs()
             Assert.Equal("Financial Year Closing Successed...", RunClosing(False, True).lblProg.Text)
         End Using
-        Dim recomputed As String() = {"1|PC101|45", "1|PC102|190", "2|AM201|60", "3|CS301|50"}
+        ' The purchase return account (6) opens with the debit note.
+        Assert.Equal({"6|0|100"}, Rows("pms3.mdb", "select pcode, dropening, cropening from party where pcode = 6"))
+        Dim recomputed As String() = {"1|PC101|45", "1|PC102|178", "2|AM201|60", "3|CS301|50"}
         Assert.Equal(recomputed, Rows("pms3.mdb", "select pno1, batchno, quantity from stock order by pno1, batchno"))
         Dim statement As New DataTable
         statement.ReadXml(Path.Combine(DataFolder, "pms3_OPENINGSTATEMENT_CLOSING.xml"))
