@@ -791,7 +791,7 @@ CREATE INDEX [replaceout__sale1] ON [replaceout] (invno);
 CREATE INDEX [release__sale1] ON [release] (invno);
 CREATE INDEX [pack__sale1] ON [pack] (invno);
 CREATE INDEX [challan__purchase1] ON [challan] (sno);
--- Compare With P_Year (issue 7): the supplier's bill number of a purchase or transfer-in (counted by
+-- Compare With P_Year: the supplier's bill number of a purchase or transfer-in (counted by
 -- pmsCompareOpening.DataFetching_PUR_TIN_CHAL), and the saved queries MSALE, MTRANSFEROUT, MCREDIT,
 -- MDEBIT, MPURCHASE, MTRANSFERIN, MMONEYDETAIL and MVOUCHERDETAIL the account-wise compare
 -- (pmsCompare.11.vb) reads from the previous year's file: each gives its document table's rows, as

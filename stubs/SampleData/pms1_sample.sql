@@ -80,17 +80,17 @@ INSERT INTO journaldetail (mno, mdate, pcode, cramount, dramount, paid, acctype)
 -- A payment voucher of 300 to Beta Healthcare, not set against a bill.
 INSERT INTO voucher (mno, mdate, salespersonno) VALUES ('1', '2025-12-01 00:00:00', 0);
 INSERT INTO voucherdetail (mno, mdate, pcode, cramount, dramount, paid, acctype) VALUES ('1', '2025-12-01 00:00:00', 13, 0, 300, 0, 'Dr');
--- Closing run (issue 5): a bank account (group 12) with an opening of 5000, then a group 20 account,
+-- Closing run: a bank account (group 12) with an opening of 5000, then a group 20 account,
 -- which opens at 0 (read after the bank, it must not take the bank's balance).
 INSERT INTO groupaccount (groupaccno, accountbook) VALUES (20, 'B');
 INSERT INTO party (pcode, pname, accounttype, dropening, cropening, billwisedetail, yearfrom) VALUES
  (14, 'State Bank', 12, 5000, 0, 0, '2025-04-01 00:00:00'),
  (15, 'Branch Account', 20, 0, 0, 0, '2025-04-01 00:00:00');
--- Compare With P_Year (issue 7): the suppliers' bill numbers of the purchases.
+-- Compare With P_Year: the suppliers' bill numbers of the purchases.
 UPDATE purchase SET invno = 'AP/' || sno;
--- Verification of records (issue 6): page 1's maintenance ran before PMS2 was closed into PMS1
+-- Verification of records: page 1's maintenance ran before PMS2 was closed into PMS1
 -- (CLOSINGMAINTANANCE, free quantity not added), so "Verification Of Records" shows page 5.
 INSERT INTO parameter2 (FieldName1, FieldValue1, FiledValue2, FIELDVALUE3, FiledUsedName) VALUES
  ('CLOSINGMAINTANANCE', 1, '0', NULL, NULL);
--- Automatic closing (issue 8): PMS1 is linked with its previous year, company 1 (\PMS2).
+-- Automatic closing: PMS1 is linked with its previous year, company 1 (\PMS2).
 INSERT INTO CompanyList (companyno) VALUES (1);

@@ -61,5 +61,5 @@ INSERT INTO saledetail (invno, pno1, batchno, expdate, quantity, freequantity, r
  ('1', 1, 'PC101', '2027-06-30 00:00:00', 70, 0, 0),
  ('2', 3, 'CS301', '2026-09-30 00:00:00', 10, 0, 0),
  ('3', 3, 'CS301', '2026-09-30 00:00:00', 10, 0, 0);
--- Compare With P_Year (issue 7): the suppliers' bill numbers of the purchases.
+-- Compare With P_Year: the suppliers' bill numbers of the purchases.
 UPDATE purchase SET invno = 'AP/' || sno;
