@@ -80,7 +80,7 @@ Partial Module common
         ' This leaves before the return value is set, so the caller gets Nothing rather than
         ' "0.00".
         If Not rsparty.RecordCount > 0 Then
-            CloseOpenRecordsets(rscompany, rsparty)
+            CloseAdo(rscompany, rsparty)
             Exit Function
         End If
 
@@ -98,7 +98,7 @@ Partial Module common
         If fyearfrom > cdtt2 Then
             result1 = cramount
             ReturnFreightBalance = Format(result1, "#########0.00")
-            CloseOpenRecordsets(rscompany, rsparty)
+            CloseAdo(rscompany, rsparty)
             Exit Function
         End If
         [cdate] = cdtt
@@ -263,14 +263,8 @@ Partial Module common
         ' The result has no thousands separator and at least "0.00". A negative balance comes out
         ' like "-25.00".
         ReturnFreightBalance = Format(result1, "########0.00")
-        CloseOpenRecordsets(rscompany, rsparty, Rs1, Rs2, rstouttot, rstintot, gcitot, rscredittot, rsdebittot, rsamountdetailtotal, rsamountdetailtotalfrom, rsjournaltotal, rsjournalfromtotal, Rs7, Rs6, rsfooterfromtot, rsfootertot, rsmjournalfromtot, rsmjournaltot)
+        CloseAdo(rscompany, rsparty, Rs1, Rs2, rstouttot, rstintot, gcitot, rscredittot, rsdebittot, rsamountdetailtotal, rsamountdetailtotalfrom, rsjournaltotal, rsjournalfromtotal, Rs7, Rs6, rsfooterfromtot, rsfootertot, rsmjournalfromtot, rsmjournaltot)
 
     End Function
-
-    Private Sub CloseOpenRecordsets(ByVal ParamArray sets() As Recordset)
-        For Each rs As Recordset In sets
-            If rs IsNot Nothing AndAlso rs.State = 1 Then rs.Close()
-        Next
-    End Sub
 
 End Module

@@ -132,24 +132,21 @@ checErr:
                 adoCn2.Close()
                 Exit Function
             Case 3112
-                CloseAdo(rstab)
-                CloseAdo(adoCn1)
-                CloseAdo(adoCn2)
+                CloseAdo(rstab, adoCn1, adoCn2)
                 Exit Function
             Case Else
-                CloseAdo(rstab)
-                CloseAdo(adoCn1)
-                CloseAdo(adoCn2)
+                CloseAdo(rstab, adoCn1, adoCn2)
                 Exit Function
         End Select
-        CloseAdo(rstab)
-        CloseAdo(adoCn1)
-        CloseAdo(adoCn2)
+        CloseAdo(rstab, adoCn1, adoCn2)
         Exit Function
     End Function
 
-    Private Sub CloseAdo(ByVal o As Object)
-        If o IsNot Nothing AndAlso (o.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then o.Close()
+    ''' <summary>Closes each of the ADO recordsets and connections given that is open.</summary>
+    Private Sub CloseAdo(ByVal ParamArray adoObjects() As Object)
+        For Each o As Object In adoObjects
+            If o IsNot Nothing AndAlso (o.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then o.Close()
+        Next
     End Sub
     ''' <summary>
     ''' Dect 1 decrypts D_pwdNW in place and 2 encrypts it; any other value toggles D_pwd. Errors

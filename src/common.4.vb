@@ -58,7 +58,7 @@ Partial Module common
         ' For an unknown party, the function exits before assigning a result, so the caller gets
         ' Nothing.
         If rs1.RecordCount <= 0 Then
-            CloseBalanceRecordsets(rs, rs1)
+            CloseAdo(rs, rs1)
             Exit Function
         End If
         ptyp = rs1.Fields("accounttype").Value
@@ -90,7 +90,7 @@ Partial Module common
         If tdt >= cdtt Then
             balan = obr
             ReturnBalance_Closing = opstr
-            CloseBalanceRecordsets(rs, rs1, rs2)
+            CloseAdo(rs, rs1, rs2)
             Exit Function
         End If
 
@@ -361,14 +361,8 @@ Partial Module common
         ' its trailing zeros when turned into a string.
         opstr = aa1 & "|PMS|" & aa2
         ReturnBalance_Closing = opstr
-        CloseBalanceRecordsets(rs, rs1, rs2, rs8, rs9, rs10, rs11, rs12, rs13, rs14, rs15, rs16, rs18, rs24, rs25, rs26, rs27, rs28, rs29, rs30, rs31, rs32, rs33, rs34, rs35)
+        CloseAdo(rs, rs1, rs2, rs8, rs9, rs10, rs11, rs12, rs13, rs14, rs15, rs16, rs18, rs24, rs25, rs26, rs27, rs28, rs29, rs30, rs31, rs32, rs33, rs34, rs35)
 
     End Function
-
-    Private Sub CloseBalanceRecordsets(ByVal ParamArray rsl() As Recordset)
-        For Each r As Recordset In rsl
-            If r IsNot Nothing AndAlso r.State = 1 Then r.Close()
-        Next
-    End Sub
 
 End Module

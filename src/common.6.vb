@@ -93,7 +93,7 @@ Partial Module common
             If CDate(dtfm) >= CDate(cdtt) Then
                 balot = straccmo
                 ReturnBalance = balot
-                CloseRecordsets(rdopen, rif, rid, rdpur, rdtrin, rdcr, rddr, ril, rim, rideb, ricr, risale, ritout, rin, rio, rdvoufrom, rdvouto, rdjoufrom, rdjouto, rdfootfrom, rdfootto, rdmjfrom, rdcom, rdmjto, rdpart)
+                CloseAdo(rdopen, rif, rid, rdpur, rdtrin, rdcr, rddr, ril, rim, rideb, ricr, risale, ritout, rin, rio, rdvoufrom, rdvouto, rdjoufrom, rdjouto, rdfootfrom, rdfootto, rdmjfrom, rdcom, rdmjto, rdpart)
                 Exit Function
             End If
 
@@ -343,12 +343,6 @@ Partial Module common
             balot = Val(mtotot1) + Val(vtotot1) + Val(jtotot1) + Val(footertotot1) + Val(mjtotot1) + Val(billboottot) + Val(billoutboottot) + Val(straccmo) + Val(drdeb) + Val(puractot) + Val(tinactot) + Val(crsaleactot) - (Val(mfromtot1) + Val(vfromtot1) + Val(jfromtot1) + Val(footerfromtot1) + Val(mjfromtot1) + Val(purtot) + Val(tinpurtot) + Val(billoutsaleactot) + Val(billsaleactot) + Val(crcrd) + Val(debactot))
             ReturnBalance = balot
         End If
-        CloseRecordsets(rdopen, rif, rid, rdpur, rdtrin, rdcr, rddr, ril, rim, rideb, ricr, risale, ritout, rin, rio, rdvoufrom, rdvouto, rdjoufrom, rdjouto, rdfootfrom, rdfootto, rdmjfrom, rdcom, rdmjto, rdpart)
+        CloseAdo(rdopen, rif, rid, rdpur, rdtrin, rdcr, rddr, ril, rim, rideb, ricr, risale, ritout, rin, rio, rdvoufrom, rdvouto, rdjoufrom, rdjouto, rdfootfrom, rdfootto, rdmjfrom, rdcom, rdmjto, rdpart)
     End Function
-
-    Private Sub CloseRecordsets(ByVal ParamArray sets() As ADODB.Recordset)
-        For Each rs As ADODB.Recordset In sets
-            If rs IsNot Nothing AndAlso rs.State = 1 Then rs.Close()
-        Next
-    End Sub
 End Module
