@@ -1,9 +1,10 @@
 ' Stand-in for Microsoft Excel's automation object (COM "Excel.Application"), which isn't on these
 ' machines. CreateObject("Excel.Application") finds this class by its ProgId (under Mono,
 ' Microsoft.VisualBasic looks for a type with that ProgIdAttribute in the calling assembly and
-' the program's folder). It has what pmsCompare.11.vb calls late-bound: Version, Workbooks.Add,
-' ActiveWorkbook.Sheets(1), Cells(r, c).Value, .Font.Bold/.Size, Cells.EntireColumn.AutoFit and
-' Visible. It keeps the cells; made visible, it writes the sheet as a CSV file beside the program.
+' the program's folder). It has what pmsCompare.ExportAndAccountWise.vb calls late-bound: Version,
+' Workbooks.Add, ActiveWorkbook.Sheets(1), Cells(r, c).Value, .Font.Bold/.Size,
+' Cells.EntireColumn.AutoFit and Visible. It keeps the cells; made visible, it writes the sheet as a
+' CSV file beside the program.
 Imports System.IO
 Imports System.Text
 

@@ -1,6 +1,6 @@
 ' Stand-in for the Windows Script Host runtime (COM IWshRuntimeLibrary, scrrun.dll), which isn't
 ' on these machines: FileSystemObject, File, TextStream and IOMode with the members the program
-' calls (common.16.vb), done with System.IO.
+' calls (common.StockUnitsAndRearrange.vb), done with System.IO.
 Imports System.IO
 
 Namespace Global.IWshRuntimeLibrary

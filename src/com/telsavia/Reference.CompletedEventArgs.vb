@@ -3,8 +3,8 @@ Option Explicit On
 
 Namespace com.telsavia
 
-    ' The event-argument types that the Completed delegates of Reference.2.vb name; nothing
-    ' raises those events, so the types carry no members.
+    ' The event-argument types that the Completed delegates of Reference.Delegates.vb name;
+    ' nothing raises those events, so the types carry no members.
 
     Public Class mpCheckDuplicateUserCompletedEventArgs
     End Class
