@@ -10,9 +10,9 @@ Imports System.Net.Mail
 Partial Module common
 
     ''' <summary>
-    ''' Returns True when a table in Ksource has more columns than the same table in Kdestination,
-    ''' or has a column name missing there (case-insensitive). Returns False when every column
-    ''' matches, and on errors other than 3011.
+    ''' Returns True when Kdestination's file does not exist, or when a table in Ksource has more
+    ''' columns than the same table in Kdestination, or has a column name missing there
+    ''' (case-insensitive). Returns False when every column matches, and on errors other than 3011.
     ''' </summary>
     Public Function FieldMatchLessK(ByRef Ksource As Object, ByRef Kdestination As Object) As Boolean
         Dim adoCn1 As New ADODB.Connection
@@ -30,10 +30,8 @@ Partial Module common
         On Error GoTo checErr
 
         If Not System.IO.File.Exists(Kdestination & "." & databaseType) Then
-            If Not System.IO.File.Exists(Kdestination & "." & databaseType) Then
-                FieldMatchLessK = True
-                Exit Function
-            End If
+            FieldMatchLessK = True
+            Exit Function
         End If
         ' Both connection strings depend on databaseType, so it must be set before this is called.
         sGetFields1 = mpReturnDynamicConstr(Ksource, databaseType)
