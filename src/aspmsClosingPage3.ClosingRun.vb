@@ -11,7 +11,7 @@ Partial Public Class aspmsClosingPage3
     ''' new database is reopened and creation, stock, bill adjustment, clearing and linking are
     ''' skipped by the jump to Dok1. Otherwise the old file is copied to the next pmsN number and
     ''' the new copy is rebuilt. Under On Error Resume Next, a failing statement is passed over and
-    ''' the next step runs on whatever state is left.
+    ''' the next step runs on whatever state is left; only a failed copy ends the run.
     ''' </summary>
     Private Sub btnNext_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         Dim NewName As String
@@ -198,8 +198,13 @@ DD1:
             If (Not System.IO.File.Exists(bbk1)) Then
                 System.IO.File.Copy(OldMdb, bbk1)
             End If
-            ' Blocks, polling once a second, until the copy is present at bbk1.
+            ' Blocks, polling once a second, until the copy is present at bbk1. A copy that failed
+            ' (a full disk, say) ends the run here with its error, before master is changed.
             While (Not System.IO.File.Exists(bbk1))
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Critical, "Financial Year Closing")
+                    Exit Sub
+                End If
                 System.Threading.Thread.Sleep(1000)
             End While
 

@@ -141,4 +141,22 @@ Public Class ClosingRunTests
         Assert.Equal(3, Query("pms.mdb", "select * from master").Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub FailedCopyOfTheOldFileEndsTheRunWithItsError()
+        ' A folder holds the new file's name, so the old file cannot be copied there. (Mono's
+        ' File.Copy copies into a folder, so the folder holds a file of the old file's name.)
+        Dim blocked As String = Path.Combine(DataFolder, "pms3.mdb")
+        Directory.CreateDirectory(blocked)
+        IO.File.WriteAllText(Path.Combine(blocked, "PMS1.mdb"), "")
+        Try
+            Using d As New Dialogs()
+                Assert.True(RunClosing(True, True).Visible)
+                Assert.Single(d.Texts)
+            End Using
+            Assert.Equal(2, Query("pms.mdb", "select * from master").Rows.Count)
+        Finally
+            Directory.Delete(blocked, True)
+        End Try
+    End Sub
+
 End Class
