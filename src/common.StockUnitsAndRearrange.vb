@@ -270,7 +270,9 @@ Partial Module common
         rsOldFiles = oldcon1.OpenSchema(ADODB.SchemaEnum.adSchemaTables)
         rsOldFiles.MoveFirst()
         Dim strLogFilePath As String = Application.StartupPath & "\Operation\ClosingCopyDBQueryErrorFile_temp.txt"
-        ' The log is cleared first, so it lists only the statements of this run.
+        ' The log is cleared first, so it lists only the statements of this run. Its folder is
+        ' made when missing, as the compare makes its own.
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "\Operation")
         If System.IO.File.Exists(strLogFilePath) = True Then
             System.IO.File.Delete(strLogFilePath)
         End If
@@ -416,7 +418,8 @@ errhand:
             Case Else
                 MsgBox(Err.Description, , "Copy DataBase")
 
-                My.Computer.FileSystem.WriteAllText(strLogFilePath, "****Error" + vbNewLine + "============" + vbNewLine + Err.Description, True)
+                ' The log path is set only once both files are open, so an earlier failure logs nothing.
+                If strLogFilePath <> "" Then My.Computer.FileSystem.WriteAllText(strLogFilePath, "****Error" + vbNewLine + "============" + vbNewLine + Err.Description, True)
         End Select
     End Sub
 

@@ -115,6 +115,34 @@ Public Class WizardTests
         Assert.Empty(Rows("select * from prodstockopening"))
     End Sub
 
+    ''' <summary>Page 1's Next with Re-Arrange ticked, reached from the main window; gives the
+    ''' messages shown.</summary>
+    Private Function ReArrange() As List(Of String)
+        OpenCompany("PMS1")
+        MDIParent1JK = New MDIParent1
+        MDIParent1JK.Show()
+        MDIParent1JK.MenuToolStripMenuItem.PerformClick()
+        MDIParent1JK.btnClosing.PerformClick()
+        pmsClosingPage1.chkRearrange.Checked = True
+        Using d As New Dialogs()
+            pmsClosingPage1.btnNext.PerformClick()
+            Assert.True(pmsClosingPage2.Visible)
+            Return d.Texts
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ReArrangeRebuildsTheFileFromTheTemplateOrSaysWhyNot()
+        Dim sales As String() = Rows("select invno, total from sale order by invno")
+        Assert.Empty(ReArrange())
+        Assert.Equal("Database Copied.", pmsClosingPage1.lblProg.Text)
+        Assert.Equal(sales, Rows("select invno, total from sale order by invno"))
+        ' A damaged template: its error is shown, and the wizard goes on.
+        IO.File.WriteAllText(Path.Combine(DataFolder, "st_pmsw.mdb"), "not a database")
+        Assert.Single(ReArrange())
+        Assert.Equal(sales, Rows("select invno, total from sale order by invno"))
+    End Sub
+
     <Fact>
     Public Sub RecloseClearsTheClosedMarkOnlyWhenTicked()
         Exec("PMS1.mdb", "update company set closing = true")
