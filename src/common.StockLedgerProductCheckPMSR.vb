@@ -359,7 +359,7 @@ Partial Module common
             While Not tpurcret.EOF
                 QtySold = QtySold + tpurcret.Fields("quantity").Value
                 QtySold1 = QtySold1 + tpurcret.Fields("quantityfree").Value
-                StockQty = StockQty - tpurcret.Fields("quantity").Value + tpurcret.Fields("quantityfree").Value
+                StockQty = StockQty - tpurcret.Fields("quantity").Value - tpurcret.Fields("quantityfree").Value
                 tpurcret.MoveNext()
             End While
 
@@ -367,7 +367,7 @@ Partial Module common
             While Not tTinret.EOF
                 QtySold = QtySold + tTinret.Fields("quantity").Value
                 QtySold1 = QtySold1 + tTinret.Fields("quantityfree").Value
-                StockQty = StockQty - tTinret.Fields("quantity").Value + tTinret.Fields("quantityfree").Value
+                StockQty = StockQty - tTinret.Fields("quantity").Value - tTinret.Fields("quantityfree").Value
                 tTinret.MoveNext()
             End While
 

@@ -35,7 +35,8 @@ Partial Module common
                     If CObj(Mytable8).NoMatch = False Then
                         xpack1 = Mytable8.Fields("pack1").Value
                         xpack2 = Mytable8.Fields("pack2").Value
-                        Dim xpack As Integer
+                        ' A pack size that is not set leaves xpack 0 for this row.
+                        Dim xpack As Integer = 0
                         xqty5 = .Fields("quantity").Value
                         Dim xtempqty As Double, xstripqty As Double, xtabqty As Double
                         ' The whole part is strips and the fraction is part of a strip. With 3.25,
@@ -43,7 +44,8 @@ Partial Module common
                         xtempqty = Int(xqty5)
                         xstripqty = xqty5 - xtempqty
                         xpack = xpack1 * xpack2
-                        xtabqty = xstripqty * xpack
+                        ' Rounded to five decimals, so 3.3 - 3 = 0.2999... of a strip of 10 is 3 tablets.
+                        xtabqty = Round(xstripqty * xpack, 5)
                         ' Any leftover below one tablet is kept as one tablet rather than dropped.
                         ' For example, 0.05 * 10 = 0.5 becomes 1.
                         If xtabqty > 0 And xtabqty < 1 Then
@@ -92,27 +94,27 @@ Partial Module common
             Do While Not .EOF
                 ' A blank field counts as 0, so a missing pack size removes the row from the check
                 ' below.
-                If .Fields("Pack1").Value <> "" Then
+                If .Fields("Pack1").Value.ToString <> "" Then
                     lP_Pack1 = .Fields("Pack1").Value
                 Else
                     lP_Pack1 = 0
                 End If
-                If .Fields("Pack2").Value <> "" Then
+                If .Fields("Pack2").Value.ToString <> "" Then
                     lP_Pack2 = .Fields("Pack2").Value
                 Else
                     lP_Pack2 = 0
                 End If
-                If .Fields("Qty").Value <> "" Then
+                If .Fields("Qty").Value.ToString <> "" Then
                     lP_TotalQty = .Fields("Qty").Value
                 Else
                     lP_TotalQty = 0
                 End If
-                If .Fields("StripQty").Value <> "" Then
+                If .Fields("StripQty").Value.ToString <> "" Then
                     lP_Strip = .Fields("StripQty").Value
                 Else
                     lP_Strip = 0
                 End If
-                If .Fields("TabQty").Value <> "" Then
+                If .Fields("TabQty").Value.ToString <> "" Then
                     lP_Tab = .Fields("TabQty").Value
                 Else
                     lP_Tab = 0
@@ -143,8 +145,9 @@ Partial Module common
                         lP_PackedQty = lP_Pack1 * lP_Pack2
 
                         ' This is the reverse split. 3.5 * 10 = 35 tablets; 35 Mod 10 = 5 loose
-                        ' tablets; Fix(35 / 10) = 3 strips.
-                        lp_PackedTab = CDbl(lP_TotalQty) * CDbl(lP_PackedQty)
+                        ' tablets; Fix(35 / 10) = 3 strips. The tablets are rounded to five decimals, so
+                        ' 59.3333333 strips of 3 are 178 tablets and not 177.9999999.
+                        lp_PackedTab = Round(CDbl(lP_TotalQty) * CDbl(lP_PackedQty), 5)
                         lP_Tab = lp_PackedTab Mod lP_PackedQty
                         lP_Tab = Fix(lP_Tab)
                         lP_Strip = CDbl(lp_PackedTab) / CDbl(lP_PackedQty)

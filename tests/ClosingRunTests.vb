@@ -110,6 +110,25 @@ Public Class ClosingRunTests
     End Sub
 
     <Fact>
+    Public Sub PmsrStockLedgerRecomputesTheStockAndSplitsItIntoStripsAndTablets()
+        ' Stock kept in strips and tablets (PMSR): product 2 in strips of 3, product 3 with no
+        ' first pack size.
+        Exec("PMS1.mdb", "alter table stock add column QUANTITYSTRIP double", "alter table stock add column QUANTITYTAB double",
+             "update product set pack1 = 3 where pno1 = 2", "update product set pack1 = null where pno1 = 3")
+        ' 10 and 2 free of PC102 returned against purchase 1, and of PC101 against a posted transfer in.
+        Exec("PMS1.mdb", "insert into purreturndetail (creditno, pno1, batchno, quantity, quantityfree, status) values ('1', 1, 'PC102', 10, 2, 'F')",
+             "insert into transferin (sno, sdate, postinginreport) values ('1', #02/10/2026#, true)",
+             "insert into tinreturndetail (creditno, pno1, batchno, quantity, quantityfree, status) values ('1', 1, 'PC101', 10, 2, 'F')")
+        ' Two tablets of AM201 and of CS301 sold.
+        Exec("PMS1.mdb", "insert into saledetail (invno, pno1, batchno, quantity, freequantity, repqty) values ('3', 2, 'AM201', 0.6666667, 0, 0), ('3', 3, 'CS301', 0.6666667, 0, 0)")
+        Using d As New Dialogs()
+            Assert.Equal("Financial Year Closing Successed...", RunClosing(False, True).lblProg.Text)
+        End Using
+        Assert.Equal({"1|PC101|33|33|0", "1|PC102|178|178|0", "2|AM201|59.3333333|59|1", "3|CS301|49.3333333|49|0"},
+                     Rows("pms3.mdb", "select pno1, batchno, quantity, quantitystrip, quantitytab from stock order by pno1, batchno"))
+    End Sub
+
+    <Fact>
     Public Sub ResumedRunReopensTheNewFileAndMakesNoOther()
         Using d As New Dialogs()
             RunClosing(True, True)

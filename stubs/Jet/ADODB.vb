@@ -1,7 +1,8 @@
 ' Stand-in for the ADODB library (Microsoft ActiveX Data Objects 2.x, msado15.dll) on the Access
 ' database engine: Connection, Recordset, Fields/Field, Command and Parameters with the enums the
 ' program uses, on SQLite through the JetStandIn engine (stubs/Jet/JetEngine.vb). A Recordset is a
-' static client-side cursor; rows of a table or of a one-table SELECT write back by rowid.
+' static client-side cursor; rows of a table, of a one-table SELECT or of a join's first table
+' write back by rowid.
 Imports System.Text.RegularExpressions
 Imports JetStandIn
 
@@ -275,9 +276,15 @@ Namespace Global.ADODB
                     at = one.Groups("cols").Index
                 Else
                     Dim star As Match = Regex.Match(sql, "^\s*select\s+(?:top\s+\d+\s+)?(?<q>\[[^\]]+\]|[A-Za-z_]\w*)\.\*\s+from\s", RegexOptions.IgnoreCase)
+                    ' "SELECT <columns> FROM t INNER JOIN ...": the columns of t write back, as Jet
+                    ' updates the many side of a join.
+                    Dim join As Match = Regex.Match(sql, "^\s*select\s+(?:top\s+\d+\s+)?(?<cols>.+?)\s+from\s+(?<tbl>\[[^\]]+\]|[A-Za-z_]\w*)\s+inner\s+join\s", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                     If star.Success AndAlso Not Regex.IsMatch(sql, "\b(union|group\s+by|having|into)\b", RegexOptions.IgnoreCase) Then
                         q = star.Groups("q").Value
                         at = star.Groups("q").Index
+                    ElseIf join.Success AndAlso Not Regex.IsMatch(sql, "\b(union|group\s+by|having|into|distinct)\b", RegexOptions.IgnoreCase) Then
+                        q = join.Groups("tbl").Value
+                        at = join.Groups("cols").Index
                     End If
                 End If
                 If q IsNot Nothing Then
