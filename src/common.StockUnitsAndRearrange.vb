@@ -495,7 +495,9 @@ errhand:
                 noOfRecNewTable = Val(nrs.RecordCount)
 
                 If oOldTableNoOfRec > 0 And noOfRecNewTable = 0 Then
-                    sql = "INSERT INTO " & TN & " SELECT * FROM " & sfile & "." & databaseType & "." & TN & "  as aa"
+                    ' The source is read through an external-database reference with its password,
+                    ' as CopyDb reads it.
+                    sql = "INSERT INTO " & TN & " SELECT * FROM [MS Access;Database=" & sfile & "." & databaseType & ";pwd=" & D_pwd & "]." & TN & "  as aa"
                     newcon1.Execute(sql)
                 End If
                 oOldTableData.Close()
