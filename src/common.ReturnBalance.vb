@@ -103,10 +103,8 @@ Partial Module common
                 'for bills booking
                 If showsale = 1 Then
                     If rif.State = 1 Then rif.Close()
-                    ' Each # literal is cut from the date's string form: characters 4-5, then 1-2,
-                    ' then 7-10. This assumes a dd/mm/yyyy short date with two-digit day and
-                    ' month, and turns it into mm-dd-yyyy for the # literal.
-                    rif.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# And #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+                    ' Each # literal is the date written mm-dd-yyyy, month first as Jet reads it.
+                    rif.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# And #" & Format(CDate(dttm), "MM-dd-yyyy") & "# And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
                 Else
                     If rif.State = 1 Then rif.Close()
                     ' Any showsale value other than 1 makes sales count as 0. The query gives 0,
@@ -115,7 +113,7 @@ Partial Module common
                 End If
                 If showtout = 1 Then
                     If rid.State = 1 Then rid.Close()
-                    rid.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+                    rid.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
                 Else
                     If rid.State = 1 Then rid.Close()
@@ -130,13 +128,13 @@ Partial Module common
                 If rddr.State = 1 Then rddr.Close()
 
                 'get purchase total
-                rdpur.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+                rdpur.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
                 ' Transfers in, credit notes and debit notes count only when postinginaccount is
                 ' true. Purchases and sales have no such filter.
-                rdtrin.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+                rdtrin.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
-                rdcr.Open("select sum(credit.gross) as purtot from credit where creditdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, 3, -1)
-                rddr.Open("select sum(debit.gross) as purtot from debit where creditdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+                rdcr.Open("select sum(credit.gross) as purtot from credit where creditdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, 3, -1)
+                rddr.Open("select sum(debit.gross) as purtot from debit where creditdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
                 ' A SUM over no rows gives Null, which is treated as 0 here and in every total
                 ' below.
@@ -183,20 +181,20 @@ Partial Module common
                 If ril.State = 1 Then ril.Close()
                 ' The net value per purchase is total plus exciseamt plus kotamt minus proddis.
                 ' This is added on the debit side.
-                ril.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#", G_Con, 3, -1)
+                ril.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#", G_Con, 3, -1)
                 If IsDBNull(ril.Fields("puractot").Value) = False Then puractot = Format(ril.Fields("puractot").Value, "#########0.00")
 
                 If rim.State = 1 Then rim.Close()
-                rim.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true ", G_Con, 3, -1)
+                rim.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, 3, -1)
                 If IsDBNull(rim.Fields("puractot").Value) = False Then tinactot = Format(rim.Fields("puractot").Value, "#########0.00")
             ElseIf acc = 6 Then
                 If rideb.State = 1 Then rideb.Close()
-                rideb.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true ", G_Con, 3, -1)
+                rideb.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, 3, -1)
                 If IsDBNull(rideb.Fields("puractot").Value) = False Then debactot = Format(rideb.Fields("puractot").Value, "#########0.00")
 
                 ' rideb is reused, so it must be closed before the second query opens.
                 If rideb.State = 1 Then rideb.Close()
-                rideb.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# ", G_Con, 3, -1)
+                rideb.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# ", G_Con, 3, -1)
                 If IsDBNull(rideb.Fields("puractot").Value) = False Then
                     ' Only the magnitude of the otheradj sum is used, e.g. -40 and 40 both give
                     ' 40.
@@ -209,7 +207,7 @@ Partial Module common
 
             ElseIf acc = 7 Then
                 If ricr.State = 1 Then ricr.Close()
-                ricr.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true", G_Con, 3, -1)
+                ricr.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true", G_Con, 3, -1)
                 If IsDBNull(ricr.Fields("saleactot").Value) = False Then crsaleactot = Format(ricr.Fields("saleactot").Value, "#########0.00")
 
             ElseIf acc = 3 Then
@@ -217,21 +215,21 @@ Partial Module common
                 ' on anything but 1. A value such as 2 therefore counts sales here but not there.
                 If showsale = 0 Then
                     If risale.State = 1 Then risale.Close()
-                    risale.Open("select 0 as saleactot from sale where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#", G_Con, 3, -1)
+                    risale.Open("select 0 as saleactot from sale where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#", G_Con, 3, -1)
                 Else
                     If risale.State = 1 Then risale.Close()
                     ' Sales are taken net of prodwisediscount and subtracted on the credit side.
-                    risale.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#", G_Con, 3, -1)
+                    risale.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#", G_Con, 3, -1)
                 End If
                 If IsDBNull(risale.Fields("saleactot").Value) = False Then billsaleactot = Format(risale.Fields("saleactot").Value, "#########0.00")
 
                 ' showtout follows the same rule as showsale above: only 0 excludes.
                 If showtout = 0 Then
                     If ritout.State = 1 Then ritout.Close()
-                    ritout.Open("select 0 as saleactot from transferout where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true ", G_Con, 3, -1)
+                    ritout.Open("select 0 as saleactot from transferout where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, 3, -1)
                 Else
                     If ritout.State = 1 Then ritout.Close()
-                    ritout.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "# and postinginaccount = true ", G_Con, 3, -1)
+                    ritout.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, 3, -1)
                 End If
                 If IsDBNull(ritout.Fields("saleactot").Value) = False Then billoutsaleactot = Format(ritout.Fields("saleactot").Value, "#########0.00")
             End If
@@ -261,26 +259,26 @@ Partial Module common
 
 
             'get from money
-            rin.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-            rio.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rin.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rio.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
             'get from voucher debit
-            rdvoufrom.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdvoufrom.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
             'get from voucher credit
-            rdvouto.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdvouto.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
             'get from journal
-            rdjoufrom.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-            rdjouto.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdjoufrom.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdjouto.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
             'get from footer
-            rdfootfrom.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdfootfrom.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
             'get from footer credit
-            rdfootto.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdfootto.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
             Dim t1 As Object = G_Con.OpenSchema(ADODB.SchemaEnum.adSchemaTables).GetRows(, , "TABLE_NAME")
-            rdmjfrom.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-            rdmjto.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Mid(CDate(dtfm), 4, 2) & "-" & Mid(CDate(dtfm), 1, 2) & "-" & Mid(CDate(dtfm), 7, 4) & "# and #" & Mid(CDate(dttm), 4, 2) & "-" & Mid(CDate(dttm), 1, 2) & "-" & Mid(CDate(dttm), 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdmjfrom.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+            rdmjto.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Format(CDate(dtfm), "MM-dd-yyyy") & "# and #" & Format(CDate(dttm), "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
 
             If IsDBNull(rin.Fields("mfromtot").Value) Then
                 mfromtot1 = 0

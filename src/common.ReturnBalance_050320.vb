@@ -105,12 +105,9 @@ Partial Module common
 
             If showsale = 1 Then
                 If rstsale.State = 1 Then rstsale.Close()
-                ' Jet reads date literals month first. The Mid calls take CStr(date) as
-                ' dd/mm/yyyy, with the day at positions 1–2, the month at 4–5 and the year at
-                ' 7–10, and rebuild it as #mm-dd-yyyy#. This works only where the current culture
-                ' formats dates that way, with a two-digit day and month. Every dated query in
-                ' this function relies on the same layout.
-                rstsale.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# And #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# And pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                ' Jet reads date literals month first, so every dated query in this function
+                ' writes its dates as #mm-dd-yyyy#.
+                rstsale.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# And #" & Format(dtt, "MM-dd-yyyy") & "# And pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             Else
                 If rstsale.State = 1 Then rstsale.Close()
                 ' Selecting a constant 0 in place of the sum leaves the party's sales out of the
@@ -120,7 +117,7 @@ Partial Module common
 
             If showtout = 1 Then
                 If rstTout.State = 1 Then rstTout.Close()
-                rstTout.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                rstTout.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             Else
                 If rstTout.State = 1 Then rstTout.Close()
                 ' As with sales, a constant 0 leaves the party's transfers out of the balance.
@@ -132,13 +129,13 @@ Partial Module common
             If rstcredit.State = 1 Then rstcredit.Close()
             If rstdebit.State = 1 Then rstdebit.Close()
 
-            rstpurchase.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstpurchase.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             ' Transfers in count only when postinginaccount is true; the same holds for credit and
             ' debit notes.
-            rsttin.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rsttin.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
-            rstcredit.Open("select sum(credit.gross) as purtot from credit where creditdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-            rstdebit.Open("select sum(debit.gross) as purtot from debit where creditdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstcredit.Open("select sum(credit.gross) as purtot from credit where creditdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstdebit.Open("select sum(debit.gross) as purtot from debit where creditdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
             If IsDBNull(rstsale.Fields("billtot").Value) Then
                 salesaleamt = 0
@@ -186,26 +183,26 @@ Partial Module common
         ' 2, purchase and transfer-in totals go to the debit side.
         If acc = 2 Then
             If rstpuramt.State = 1 Then rstpuramt.Close()
-            rstpuramt.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstpuramt.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rstpuramt.Fields("puractot").Value) Then
                 purchaseacamt = Format(rstpuramt.Fields("puractot").Value, "#########0.00")
             End If
 
             If rsttinamt.State = 1 Then rsttinamt.Close()
-            rsttinamt.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rsttinamt.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rsttinamt.Fields("puractot").Value) Then transferinacamt = Format(rsttinamt.Fields("puractot").Value, "#########0.00")
         ElseIf acc = 6 Then
 
             If rstdebitamt.State = 1 Then rstdebitamt.Close()
             ' Debit notes are taken net of lessdiscount and end up on the credit side of the
             ' closing formula.
-            rstdebitamt.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstdebitamt.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rstdebitamt.Fields("puractot").Value) Then debitacamt = Format(rstdebitamt.Fields("puractot").Value, "#########0.00")
 
             If rstdebitamt.State = 1 Then rstdebitamt.Close()
             ' When this sum is not null it is added to the debit-note figure above, taken as a
             ' positive value. A total of -40 and a total of 40 both subtract 40.
-            rstdebitamt.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstdebitamt.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rstdebitamt.Fields("puractot").Value) Then
                 If rstdebitamt.Fields("puractot").Value > 0 Then
                     debitacamt = debitacamt + Format(rstdebitamt.Fields("puractot").Value, "#########0.00")
@@ -218,7 +215,7 @@ Partial Module common
 
             If rstcreditamt.State = 1 Then rstcreditamt.Close()
             ' Credit notes are taken net of lessdiscount and are added on the debit side.
-            rstcreditamt.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+            rstcreditamt.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             If Not IsDBNull(rstcreditamt.Fields("saleactot").Value) Then
                 creditacamt = Format(rstcreditamt.Fields("saleactot").Value, "#########0.00")
             End If
@@ -229,10 +226,10 @@ Partial Module common
             ' prodwisediscount, is subtracted through saleretamt.
             If showsale = 0 Then
                 If rstsaleamt.State = 1 Then rstsaleamt.Close()
-                rstsaleamt.Open("select 0 as saleactot from sale where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                rstsaleamt.Open("select 0 as saleactot from sale where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             Else
                 If rstsaleamt.State = 1 Then rstsaleamt.Close()
-                rstsaleamt.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                rstsaleamt.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             End If
             If Not IsDBNull(rstsaleamt.Fields("saleactot").Value) Then
                 saleretamt = Format(rstsaleamt.Fields("saleactot").Value, "#########0.00")
@@ -240,10 +237,10 @@ Partial Module common
 
             If showtout = 0 Then
                 If rsttoutamt.State = 1 Then rsttoutamt.Close()
-                rsttoutamt.Open("select 0 as saleactot from transferout where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                rsttoutamt.Open("select 0 as saleactot from transferout where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             Else
                 If rsttoutamt.State = 1 Then rsttoutamt.Close()
-                rsttoutamt.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+                rsttoutamt.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
             End If
 
             ' The transfer-out total, net of prodwisediscount, is subtracted through salereturn.
@@ -283,21 +280,21 @@ Partial Module common
         ' dropped, because a null mdate fails the between test. Credits (cramount) here lower the
         ' balance and debits in the next query raise it. The voucher, journal, footer and mjournal
         ' pairs follow the same rule.
-        rstmfrom.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-        rstmto.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstmfrom.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstmto.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
-        rstvfrom.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-        rstvto.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstvfrom.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstvto.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
-        rstjfrom.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-        rstjto.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstjfrom.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstjto.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
         ' footerdetail carries its own mdate, so these two queries need no header join.
-        rstffrom.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-        rstfto.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstffrom.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstfto.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
-        rstmjfrom.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-        rstmjto.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Mid(CStr(dtf), 4, 2) & "-" & Mid(CStr(dtf), 1, 2) & "-" & Mid(CStr(dtf), 7, 4) & "# and #" & Mid(CStr(dtt), 4, 2) & "-" & Mid(CStr(dtt), 1, 2) & "-" & Mid(CStr(dtt), 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstmjfrom.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
+        rstmjto.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" & Format(dtf, "MM-dd-yyyy") & "# and #" & Format(dtt, "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
 
 
         If IsDBNull(rstmfrom.Fields("mfromtot").Value) Then

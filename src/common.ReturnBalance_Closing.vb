@@ -102,12 +102,10 @@ Partial Module common
 
             If showsale = 1 Then
                 If rs8.State = 1 Then rs8.Close()
-                ' The date literal is cut out of the date's string form: characters 4-5, then 1-2,
-                ' then 7-10. This assumes a dd/MM/yyyy short date with two-digit day and month,
-                ' and rebuilds it as month-day-year for the #...# literal. For example, 05/04/2023
+                ' The date literal is written month-day-year, as Jet reads it: 5 April 2023
                 ' becomes #04-05-2023#. Every query below repeats this pattern, so any change to
                 ' it must be made in all of them.
-                rs8.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# And #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# And pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+                rs8.Open("Select sum(sale.gross) As billtot from sale where invdate between #" & Format(tdt, "MM-dd-yyyy") & "# And #" & Format(fdt, "MM-dd-yyyy") & "# And pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
             Else
                 If rs8.State = 1 Then rs8.Close()
                 ' When showsale is not 1, a constant 0 is selected in place of the sum, so the
@@ -118,7 +116,7 @@ Partial Module common
             'for transfer out
             If showtout = 1 Then
                 If rs24.State = 1 Then rs24.Close()
-                rs24.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+                rs24.Open("select sum(transferout.gross) as billtot from transferout where invdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
             Else
                 If rs24.State = 1 Then rs24.Close()
                 rs24.Open("select 0 as billtot from transferout where invno='0'  and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
@@ -131,10 +129,10 @@ Partial Module common
             If rs11.State = 1 Then rs11.Close()
             If rs12.State = 1 Then rs12.Close()
 
-            rs9.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-            rs10.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-            rs11.Open("select sum(credit.gross) as purtot from credit where creditdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, CursorTypeEnum.adOpenStatic)
-            rs12.Open("select sum(debit.gross) as purtot from debit where creditdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+            rs9.Open("select sum(purchase.invamt) as purtot from purchase where sdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+            rs10.Open("select sum(transferin.invamt) as purtot from transferin where sdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+            rs11.Open("select sum(credit.gross) as purtot from credit where creditdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and pcode = " & LTrim(Str(acc)) & " and postinginaccount = true", G_Con, CursorTypeEnum.adOpenStatic)
+            rs12.Open("select sum(debit.gross) as purtot from debit where creditdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true and pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
 
             ' On the party side, sales, posted transfers out and debit notes are debits.
             ' Purchases, posted transfers in and credit notes are credits.
@@ -183,19 +181,19 @@ Partial Module common
             ' For code 2, the purchase value is total plus excise plus kot less product discount,
             ' and it goes to the debit side (ocr). Transfers in go to obrin, which is also on the
             ' debit side.
-            rs13.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#", G_Con, CursorTypeEnum.adOpenStatic)
+            rs13.Open("select sum(purchase.total+purchase.exciseamt+purchase.kotamt-purchase.proddis) as puractot from purchase where sdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#", G_Con, CursorTypeEnum.adOpenStatic)
             If Not IsDBNull(rs13.Fields("puractot").Value) Then
                 ocr = Format(rs13.Fields("puractot").Value, "#########0.00")
             End If
             If rs14.State = 1 Then rs14.Close()
-            rs14.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
+            rs14.Open("select sum(transferin.total+transferin.exciseamt+transferin.kotamt-transferin.proddis) as puractot from transferin where sdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
             If Not IsDBNull(rs14.Fields("puractot").Value) Then
                 obrin = Format(rs14.Fields("puractot").Value, "#########0.00")
             End If
         Else
             If acc = 6 Then
                 If rs15.State = 1 Then rs15.Close()
-                rs15.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
+                rs15.Open("select sum(debit.amount-debit.lessdiscount) as puractot from debit where creditdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
                 If Not IsDBNull(rs15.Fields("puractot").Value) Then
                     ocb = Format(rs15.Fields("puractot").Value, "#########0.00")
                 End If
@@ -203,7 +201,7 @@ Partial Module common
                 ' The sign of the summed other adjustments is dropped, so ocb ends up as a
                 ' positive credit-side figure. A non-null sum here is added to the debit-note
                 ' total taken above.
-                rs15.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# ", G_Con, CursorTypeEnum.adOpenStatic)
+                rs15.Open("select sum(purchase.otheradj) as puractot from purchase where sdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# ", G_Con, CursorTypeEnum.adOpenStatic)
                 If Not IsDBNull(rs15.Fields("puractot").Value) Then
                     If rs15.Fields("puractot").Value > 0 Then
                         ocb = ocb + Format(rs15.Fields("puractot").Value, "#########0.00")
@@ -216,7 +214,7 @@ Partial Module common
                 If acc = 7 Then
                     If rs16.State = 1 Then rs16.Close()
                     ' For code 7, credit notes net of their discount go to the debit side (crc).
-                    rs16.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true", G_Con, CursorTypeEnum.adOpenStatic)
+                    rs16.Open("select sum(credit.amount - credit.lessdiscount) as saleactot from credit where creditdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true", G_Con, CursorTypeEnum.adOpenStatic)
                     If Not IsDBNull(rs16.Fields("saleactot").Value) Then
                         crc = Format(rs16.Fields("saleactot").Value, "#########0.00")
                     End If
@@ -227,12 +225,12 @@ Partial Module common
                             If rs18.State = 1 Then rs18.Close()
                             ' When showsale is 0, a constant 0 is selected in place of the sum, so
                             ' sales stay out of the credit side.
-                            rs18.Open("select 0 as saleactot from sale where invdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#", G_Con, CursorTypeEnum.adOpenStatic)
+                            rs18.Open("select 0 as saleactot from sale where invdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#", G_Con, CursorTypeEnum.adOpenStatic)
                         Else
                             If rs18.State = 1 Then rs18.Close()
                             ' For code 3, sales net of product-wise discount go to the credit side
                             ' (obs), and transfers out go to obb.
-                            rs18.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#", G_Con, CursorTypeEnum.adOpenStatic)
+                            rs18.Open("select sum(sale.total-sale.prodwisediscount) as saleactot from sale where invdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#", G_Con, CursorTypeEnum.adOpenStatic)
 
                         End If
                         If Not IsDBNull(rs18.Fields("saleactot").Value) Then
@@ -241,10 +239,10 @@ Partial Module common
 
                         If showtout = 0 Then
                             If rs25.State = 1 Then rs25.Close()
-                            rs25.Open("select 0 as saleactot from transferout where invdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
+                            rs25.Open("select 0 as saleactot from transferout where invdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
                         Else
                             If rs25.State = 1 Then rs25.Close()
-                            rs25.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
+                            rs25.Open("select sum(transferout.total-prodwisediscount) as saleactot from transferout where invdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "# and postinginaccount = true ", G_Con, CursorTypeEnum.adOpenStatic)
                         End If
                         If Not IsDBNull(rs25.Fields("saleactot").Value) Then
                             obb = Format(rs25.Fields("saleactot").Value, "#########0.00")
@@ -278,20 +276,20 @@ Partial Module common
         ' The WHERE filter is on the header's date, so detail rows without a matching header drop
         ' out despite the left join. Credit amounts go to the credit side and debit amounts to the
         ' debit side, filtered by pcode.
-        rs26.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs27.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs28.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs29.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs30.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs31.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs26.Open("select sum(moneydetail.cramount) as mfromtot from moneydetail left join [money] on moneydetail.mno = [money].mno where ([money].mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs27.Open("select sum(moneydetail.dramount) as mtotot from moneydetail left join [money] on moneydetail.mno = [money].mno  where ([money].mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and moneydetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs28.Open("select sum(voucherdetail.cramount) as vfromtot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs29.Open("select sum(voucherdetail.dramount) as vtotot from voucherdetail left join voucher on voucherdetail.mno = voucher.mno where (voucher.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and voucherdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs30.Open("select sum(journaldetail.cramount) as vfromtot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs31.Open("select sum(journaldetail.dramount) as vtotot from journaldetail left join journal on journaldetail.mno = journal.mno where (journal.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and journaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
 
 
         ' Footer rows carry their own mdate, so there is no header join here.
-        rs32.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs33.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs32.Open("select sum(footerdetail.cramount) as vfromtot from footerdetail where (mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs33.Open("select sum(footerdetail.dramount) as vtotot from footerdetail where (mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and footerdetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
 
-        rs34.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
-        rs35.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" + Mid(tdt, 4, 2) & "-" & Mid(tdt, 1, 2) & "-" & Mid(tdt, 7, 4) & "# and #" & Mid(fdt, 4, 2) & "-" & Mid(fdt, 1, 2) & "-" & Mid(fdt, 7, 4) & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs34.Open("select sum(mjournaldetail.cramount) as vfromtot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
+        rs35.Open("select sum(mjournaldetail.dramount) as vtotot from mjournaldetail left join mjournal on mjournaldetail.mno = mjournal.mno where (mjournal.mdate between #" + Format(tdt, "MM-dd-yyyy") & "# and #" & Format(fdt, "MM-dd-yyyy") & "#) and mjournaldetail.pcode = " & LTrim(Str(acc)), G_Con, CursorTypeEnum.adOpenStatic)
         If IsDBNull(rs26.Fields("mfromtot").Value) Then
             mftot = 0
         Else

@@ -101,30 +101,29 @@ Partial Module common
             If ssb.State = 1 Then ssb.Close()
             If ssa.State = 1 Then ssa.Close()
             If ssw.State = 1 Then ssw.Close()
-            ' The date text assumes the Date converts to dd/MM/yyyy with two-digit day and month.
-            ' Mid then swaps it into the month-first form Access expects, so 05/03/2024 becomes
-            ' #03-05-2024#. Between includes both ends. Unlike the ledger queries below, these six
-            ' discount sums are not filtered by pcode.
+            ' The dates are written in the month-first form Access expects, so 5 March 2024
+            ' becomes #03-05-2024#. Between includes both ends. Unlike the ledger queries below,
+            ' these six discount sums are not filtered by pcode.
             sst.Open("Select sum(sale." & tns & ") As billtot from  sale where invdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "# " _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "# " _
             , G_Con, 3, -1)
             ssd.Open("Select sum(purchase.cashdiscountamount) As billtot from  purchase where sdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "# " _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "# " _
             , G_Con, 3, -1)
 
             ssc.Open("Select sum(transferout." & tns & ") As billtot from  transferout where invdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "# And postinginaccount = True" _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "# And postinginaccount = True" _
                                                    , G_Con, 3, -1)
 
             ssb.Open("Select sum(transferin.cashdiscountamount) As billtot from  transferin where sdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "# And postinginaccount = True" _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "# And postinginaccount = True" _
                                                    , G_Con, 3, -1)
 
             ssa.Open("Select sum(wholesale." & tns & ") As billtot from  wholesale where invdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#" _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#" _
                   , G_Con, 3, -1)
             ssw.Open("Select sum(credit.cashdiscountamt) As billtot from  credit where creditdate " &
-            "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "# And postinginaccount = True" _
+            "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "# And postinginaccount = True" _
             , G_Con, 3, -1)
 
             ' Sum over no rows gives one row with Null, so an empty range counts as 0. Format
@@ -184,42 +183,42 @@ Partial Module common
             ' header mno falls in the date range. Money, voucher, journal and mjournal take their
             ' dates from their header tables.
             mfss.Open("Select sum(moneydetail.cramount) As mfromtot from  moneydetail where mno In (Select money.mno from  [money] where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                                                    , G_Con, 3, -1)
 
             mfas.Open("Select sum(moneydetail.dramount) As mtotot from  moneydetail where mno In (Select money.mno from  [money] where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                                                    , G_Con, 3, -1)
 
             rga.Open("Select sum(voucherdetail.cramount) As vfromtot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
 
             ree.Open("Select sum(voucherdetail.dramount) As vtotot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
             jga.Open("Select sum(journaldetail.cramount) As vfromtot from  journaldetail where mno In (Select journal.mno from  journal where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
 
             jin.Open("Select sum(journaldetail.dramount) As vtotot from  journaldetail where mno In (Select journal.mno from  journal where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
 
             ' Footer records take mdate from footerdetail itself, not from a separate header
             ' table.
             fga.Open("Select sum(footerdetail.cramount) As vfromtot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
             fin.Open("Select sum(footerdetail.dramount) As vtotot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
             bga.Open("Select sum(mjournaldetail.cramount) As vfromtot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
 
             bin.Open("Select sum(mjournaldetail.dramount) As vtotot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate " &
-              "between #" & VB.Mid(fdate, 4, 2) & "-" & VB.Mid(fdate, 1, 2) & "-" & VB.Mid(fdate, 7, 4) & "# And #" & VB.Mid(tdate, 4, 2) & "-" & VB.Mid(tdate, 1, 2) & "-" & VB.Mid(tdate, 7, 4) & "#) And pcode = " & LTrim(Str(acc)) _
+              "between #" & VB.Format(fdate, "MM-dd-yyyy") & "# And #" & VB.Format(tdate, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)) _
                              , G_Con, 3, -1)
 
             If IsDBNull(mfss.Fields("mfromtot").Value) Then

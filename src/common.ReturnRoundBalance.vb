@@ -51,22 +51,20 @@ Partial Module common
         If rstind.State = 1 Then rstind.Close()
         If rstinf.State = 1 Then rstinf.Close()
         If rsOwn.State = 1 Then rsOwn.Close()
-        ' Each date is rebuilt from its string form, read as dd/MM/yyyy, into an MM-dd-yyyy
-        ' literal. Characters 4-5 become the month, 1-2 the day and 7-10 the year. This holds only
-        ' while the current culture renders dates that way.
-        rsbl.Open("Select sum(sale." & roundtype & ") As billtot from  sale where invdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# ", G_Con, 3, -1)
-        rspmain.Open("Select sum(purchase." & roundtype & ") As billtot from  purchase where sdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# ", G_Con, 3, -1)
+        ' Each date is written as an MM-dd-yyyy literal, month first as Jet reads it.
+        rsbl.Open("Select sum(sale." & roundtype & ") As billtot from  sale where invdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# ", G_Con, 3, -1)
+        rspmain.Open("Select sum(purchase." & roundtype & ") As billtot from  purchase where sdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# ", G_Con, 3, -1)
         ' Only transfers, credit notes and debit notes flagged postinginaccount are counted.
-        rstind.Open("Select sum(transferout." & roundtype & ") As billtot from  transferout where invdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# And postinginaccount = True", G_Con, 3, -1)
-        rstinf.Open("Select sum(transferin." & roundtype & ") As billtot from  transferin where sdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# And postinginaccount = True", G_Con, 3, -1)
-        rsOwn.Open("Select sum(wholesale." & roundtype & ") As billtot from  wholesale where invdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#", G_Con, 3, -1)
+        rstind.Open("Select sum(transferout." & roundtype & ") As billtot from  transferout where invdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# And postinginaccount = True", G_Con, 3, -1)
+        rstinf.Open("Select sum(transferin." & roundtype & ") As billtot from  transferin where sdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# And postinginaccount = True", G_Con, 3, -1)
+        rsOwn.Open("Select sum(wholesale." & roundtype & ") As billtot from  wholesale where invdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#", G_Con, 3, -1)
         If acc = 8 Then
             roundtype = "roundedoff"
         End If
         If pur1.State = 1 Then pur1.Close()
         If re1.State = 1 Then re1.Close()
-        pur1.Open("Select sum(credit." & roundtype & ") As purtot from  credit where creditdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# And postinginaccount = True", G_Con, 3, -1)
-        re1.Open("Select sum(debit." & roundtype & ") As purtot from  debit where creditdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "# And postinginaccount = True", G_Con, 3, -1)
+        pur1.Open("Select sum(credit." & roundtype & ") As purtot from  credit where creditdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# And postinginaccount = True", G_Con, 3, -1)
+        re1.Open("Select sum(debit." & roundtype & ") As purtot from  debit where creditdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "# And postinginaccount = True", G_Con, 3, -1)
         ' SUM returns Null when no rows match, which counts as 0. Otherwise the sum is rounded to
         ' two decimals first, so 12.3456 adds as 12.35.
         If IsDBNull(rsbl.Fields("billtot").Value) = True Then bclbil = 0 Else bclbil = CDbl(Format(rsbl.Fields("billtot").Value, "#########0.00"))
@@ -117,17 +115,17 @@ Partial Module common
         If rs1.State = 1 Then rs1.Close()
         ' The cash, voucher and journal sums keep only detail lines for this party whose header
         ' date falls in the range.
-        rs3.Open("Select sum(moneydetail.cramount) As mfromtot from  moneydetail where mno In (Select money.mno from  money where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rs4.Open("Select sum(moneydetail.dramount) As mtotot from  moneydetail where mno In (Select money.mno from  money where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsish.Open("Select sum(voucherdetail.cramount) As vfromtot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsmjo.Open("Select sum(voucherdetail.dramount) As vtotot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsjod.Open("Select sum(journaldetail.cramount) As vfromtot from  journaldetail where mno In (Select journal.mno from  journal where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsval.Open("Select sum(journaldetail.dramount) As vtotot from  journaldetail where mno In (Select journal.mno from  journal where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsmdr.Open("Select sum(mjournaldetail.cramount) As vfromtot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rsdr.Open("Select sum(mjournaldetail.dramount) As vtotot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rs3.Open("Select sum(moneydetail.cramount) As mfromtot from  moneydetail where mno In (Select money.mno from  money where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rs4.Open("Select sum(moneydetail.dramount) As mtotot from  moneydetail where mno In (Select money.mno from  money where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsish.Open("Select sum(voucherdetail.cramount) As vfromtot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsmjo.Open("Select sum(voucherdetail.dramount) As vtotot from  voucherdetail where mno In (Select voucher.mno from  voucher where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsjod.Open("Select sum(journaldetail.cramount) As vfromtot from  journaldetail where mno In (Select journal.mno from  journal where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsval.Open("Select sum(journaldetail.dramount) As vtotot from  journaldetail where mno In (Select journal.mno from  journal where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsmdr.Open("Select sum(mjournaldetail.cramount) As vfromtot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rsdr.Open("Select sum(mjournaldetail.dramount) As vtotot from  mjournaldetail where mno In (Select mjournal.mno from  mjournal where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
         ' For footerdetail, both the date and the mno come from the detail table itself.
-        rs2.Open("Select sum(footerdetail.cramount) As vfromtot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
-        rs1.Open("Select sum(footerdetail.dramount) As vtotot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate between #" & Mid(dd, 4, 2) & "-" & Mid(dd, 1, 2) & "-" & Mid(dd, 7, 4) & "# And #" & Mid(ff, 4, 2) & "-" & Mid(ff, 1, 2) & "-" & Mid(ff, 7, 4) & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rs2.Open("Select sum(footerdetail.cramount) As vfromtot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
+        rs1.Open("Select sum(footerdetail.dramount) As vtotot from  footerdetail where mno In (Select footerdetail.mno from  footerdetail where mdate between #" & Format(dd, "MM-dd-yyyy") & "# And #" & Format(ff, "MM-dd-yyyy") & "#) And pcode = " & LTrim(Str(acc)), G_Con, 3, -1)
         If IsDBNull(rs3.Fields("mfromtot").Value) = True Then
             vsalesd = 0
         Else

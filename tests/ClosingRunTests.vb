@@ -129,6 +129,24 @@ Public Class ClosingRunTests
     End Sub
 
     <Fact>
+    Public Sub BalancesOfTheRunDoNotDependOnTheShortDateFormat()
+        ' A machine whose short dates are day first without leading zeros, as 1/4/2025.
+        Dim before As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim dayFirst As Globalization.CultureInfo = CType(before.Clone(), Globalization.CultureInfo)
+        dayFirst.DateTimeFormat.ShortDatePattern = "d/M/yyyy"
+        Threading.Thread.CurrentThread.CurrentCulture = dayFirst
+        Try
+            Using d As New Dialogs()
+                Assert.Equal("Financial Year Closing Successed...", RunClosing(True, True).lblProg.Text)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = before
+        End Try
+        Assert.Equal({"1|2400|0", "2|6428.58|0", "3|0|5178.57", "11|2000|500", "12|0|2000", "13|300|1200", "14|5000|0"},
+                     Rows("pms3.mdb", "select pcode, dropening, cropening from party where dropening <> 0 or cropening <> 0 order by pcode"))
+    End Sub
+
+    <Fact>
     Public Sub ResumedRunReopensTheNewFileAndMakesNoOther()
         Using d As New Dialogs()
             RunClosing(True, True)
