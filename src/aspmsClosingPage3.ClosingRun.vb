@@ -11,7 +11,8 @@ Partial Public Class aspmsClosingPage3
     ''' new database is reopened and creation, stock, bill adjustment, clearing and linking are
     ''' skipped by the jump to Dok1. Otherwise the old file is copied to the next pmsN number and
     ''' the new copy is rebuilt. Under On Error Resume Next, a failing statement is passed over and
-    ''' the next step runs on whatever state is left; only a failed copy ends the run.
+    ''' the next step runs on whatever state is left; a failed copy of the old file ends the run
+    ''' instead.
     ''' </summary>
     Private Sub btnNext_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         Dim NewName As String

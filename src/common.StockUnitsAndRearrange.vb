@@ -44,7 +44,8 @@ Partial Module common
                         xtempqty = Int(xqty5)
                         xstripqty = xqty5 - xtempqty
                         xpack = xpack1 * xpack2
-                        ' Rounded to five decimals, so 3.3 - 3 = 0.2999... of a strip of 10 is 3 tablets.
+                        ' Rounded to five decimals, so 3.3 - 3 = 0.2999... of a strip of 10 is 3
+                        ' tablets.
                         xtabqty = Round(xstripqty * xpack, 5)
                         ' Any leftover below one tablet is kept as one tablet rather than dropped.
                         ' For example, 0.05 * 10 = 0.5 becomes 1.
